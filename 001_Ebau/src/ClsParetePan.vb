@@ -1,6 +1,6 @@
 Imports it.zenvozo.base
 Imports System.Math
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Data.SQLite
 Public Class ClsParetePan
     Inherits ClsPareteTermica

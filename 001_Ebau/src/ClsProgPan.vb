@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Collections.ObjectModel
 Imports it.zenvozo.base
 

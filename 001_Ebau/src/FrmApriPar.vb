@@ -12,7 +12,7 @@ Public Class FrmApriPar
     Private Sub AggiornaPar()
 
         'Scansiona il database ricavando l'elenco delle stratigrafie
-        Dim cmd As System.Data.OleDb.OleDbCommand
+        Dim cmd As OleDb.OleDbCommand
         Dim sSql As String = ""
         ' bDB=1 reads the pareti11552 table through ZenvozoIO.conn; any other value reads the
         ' user's pareti table through connUte.
@@ -23,7 +23,7 @@ Public Class FrmApriPar
             cmd = New Data.OleDb.OleDbCommand With {.Connection = connUte}
             sSql = "SELECT * FROM pareti WHERE U>0 "
         End If
-        Dim dr As System.Data.OleDb.OleDbDataReader
+        Dim dr As OleDb.OleDbDataReader
 
         ' Indexes follow the cboOrient items: 0 ceilings, 1 walls, 2 floors. Index 3 (all
         ' elements) adds no condition.
@@ -106,14 +106,14 @@ Public Class FrmApriPar
 
             ' IDpar is taken back from the row header text written in AggiornaPar.
             Dim iPar As Integer = grdPar.Rows(e.RowIndex).HeaderCell.Value
-            Dim cmd As System.Data.OleDb.OleDbCommand
+            Dim cmd As OleDb.OleDbCommand
             Dim sCmd As String = "SELECT * FROM paretiMat WHERE IDpar=" & iPar & " ORDER BY nr"
             If bDB = 1 Then
                 cmd = New Data.OleDb.OleDbCommand With {.Connection = ZenvozoIO.conn, .CommandText = sCmd}
             Else
                 cmd = New Data.OleDb.OleDbCommand With {.Connection = connUte, .CommandText = sCmd}
             End If
-            Dim dr As System.Data.OleDb.OleDbDataReader
+            Dim dr As OleDb.OleDbDataReader
             ' If the query fails, the layer grid is left as it was.
             Try
                 dr = cmd.ExecuteReader

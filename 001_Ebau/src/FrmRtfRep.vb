@@ -7,7 +7,7 @@ Imports MigraDoc.Rendering
 Imports MigraDoc.DocumentObjectModel.Shapes.Charts
 Imports it.zenvozo.base
 Imports Bau = it.zenvozo.base
-Imports System.Data.OleDb
+Imports OleDb
 Imports MigraDoc.Rendering.Forms
 Imports System.Windows.Forms.DataVisualization.Charting
 Imports System.Drawing.Imaging
@@ -494,7 +494,7 @@ Public Class FrmRtfRep
         r(12).AddParagraph("SO")
         For i As Integer = 1 To 12
             r = t.AddRow
-            r(0).AddParagraph(Bau.Mese(i))
+            r(0).AddParagraph(Bau.ZenvozoUtil.Mese(i))
             r(1).AddParagraph(clm.Te(i).ToString("0.0"))
             r(2).AddParagraph(clm.Press(i).ToString("0"))
             ' Humidity is stored as a fraction: 0.653 prints as 65.3.
@@ -503,7 +503,7 @@ Public Class FrmRtfRep
                 ' Monthly irradiation is the days in the month times Irr; for example, 31 days at
                 ' 2.5 gives 77.5. Index j follows the heading order Oriz., S, SE, E, NE, N, NO, O,
                 ' SO.
-                r(4 + j).AddParagraph((Bau.GiorniMese(i) * clm.Irr(i, j)).ToString("0.0"))
+                r(4 + j).AddParagraph((Bau.ZenvozoUtil.GiorniMese(i) * clm.Irr(i, j)).ToString("0.0"))
             Next
         Next
 

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 
 ''' <summary>
 ''' Holds the one client record of a job; Salva keeps the anagr table at a single row.

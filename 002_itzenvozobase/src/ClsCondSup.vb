@@ -1,5 +1,5 @@
 Imports System.Data.SQLite
-Imports System.Data.OleDb
+Imports OleDb
 ''' <summary>
 ''' Holds the monthly indoor and outdoor conditions for one wall. Months use indexes 1 to 12.
 ''' Changing any input through its property recomputes every result at once.

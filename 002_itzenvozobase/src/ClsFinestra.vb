@@ -1,6 +1,6 @@
 Imports it.zenvozo.elem
 Imports it.zenvozo.util
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Data.SQLite
 Imports System.Windows.Forms
 

@@ -766,7 +766,7 @@ Public Class ClsMateriale
             SalvaMuVar(cnn, IDmat)
         End If
     End Sub
-    Public Sub Salva(ByRef cnn As System.Data.OleDb.OleDbConnection, ByVal IDmat As Integer, Optional ByVal nr As Integer = 0)
+    Public Sub Salva(ByRef cnn As OleDb.OleDbConnection, ByVal IDmat As Integer, Optional ByVal nr As Integer = 0)
         Dim cmd As OleDb.OleDbCommand
         Dim dr As OleDb.OleDbDataReader
         cmd = New OleDb.OleDbCommand("SELECT * FROM materiali WHERE cat=? AND descr='" & ZenvozoUtil.Apo2(descr) & "'", cnn)
@@ -904,8 +904,8 @@ Public Class ClsMateriale
         End Try
     End Sub
 
-    Private Sub SalvaMuVar(ByRef cnn As System.Data.OleDb.OleDbConnection, ByVal ID As Integer)
-        Dim cmd As New System.Data.OleDb.OleDbCommand("", cnn)
+    Private Sub SalvaMuVar(ByRef cnn As OleDb.OleDbConnection, ByVal ID As Integer)
+        Dim cmd As New OleDb.OleDbCommand("", cnn)
         Try
             cmd.CommandText = "DELETE FROM sdvar WHERE IDmat=" & ID
             cmd.ExecuteNonQuery()

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Data.SQLite
 
 Public Class ClsPareteTermica
@@ -497,7 +497,7 @@ Public Class ClsPareteTermica
     End Sub
     Public Overrides Sub Salva(ByRef cnn As OleDbConnection, ByVal tabella As String, ByVal tabellaMat As String, ByVal IDtab As String, ByVal ID As Integer, ByVal IDtab1 As String, ByVal ID1 As Integer)
         MyBase.Salva(cnn, tabella, tabellaMat, IDtab, ID, IDtab1, ID1)
-        Dim cmd As New System.Data.OleDb.OleDbCommand("", cnn)
+        Dim cmd As New OleDb.OleDbCommand("", cnn)
         ' A failing UPDATE is taken to mean the column is missing. It is added, every row is set
         ' to the default, and the UPDATE is retried. A second failure propagates.
         Try

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Data.SQLite
 
 Public Class ClsTrasp
@@ -40,7 +40,7 @@ Public Class ClsTrasp
             CreaTabella(cnn)
         End Try
 
-        aCMD.CommandText = "INSERT INTO finTrasp (IDfin,nrVetri,incl,Ag,Ug) VALUES (" & ID & "," & mNrVetri & "," & mIncl.ToString.VirgPunto & "," & mArea.ToString.VirgPunto & "," & mU.ToString.VirgPunto & ")"
+        aCMD.CommandText = "INSERT INTO finTrasp (IDfin,nrVetri,incl,Ag,Ug) VALUES (" & ID & "," & mNrVetri & "," & VirgPunto(mIncl.ToString) & "," & VirgPunto(mArea.ToString) & "," & VirgPunto(mU.ToString) & ")"
         aCMD.ExecuteNonQuery()
         aCMD.CommandText = "UPDATE finTrasp SET descr=? WHERE IDfin=" & ID
         ' OleDb binds "?" by position, so the parameter name is not matched. The command is
@@ -49,7 +49,7 @@ Public Class ClsTrasp
         aCMD.ExecuteNonQuery()
         aCMD.Parameters.Clear()
 
-        aCMD.CommandText = "UPDATE finTrasp SET g=" & mg.ToString.VirgPunto & " WHERE IDfin=" & ID
+        aCMD.CommandText = "UPDATE finTrasp SET g=" & VirgPunto(mg.ToString) & " WHERE IDfin=" & ID
         aCMD.ExecuteNonQuery()
         aCMD.CommandText = "UPDATE finTrasp SET bCalcU=" & bCalcU.ToString & ", bCalcG=" & bCalcG.ToString & " WHERE IDfin=" & ID
         aCMD.ExecuteNonQuery()
@@ -71,7 +71,7 @@ Public Class ClsTrasp
             CreaTabella(cnn)
         End Try
 
-        aCMD.CommandText = "INSERT INTO finTrasp (IDfin,nrVetri,incl,Ag,Ug) VALUES (" & ID & "," & mNrVetri & "," & mIncl.ToString.VirgPunto & "," & mArea.ToString.VirgPunto & "," & mU.ToString.VirgPunto & ")"
+        aCMD.CommandText = "INSERT INTO finTrasp (IDfin,nrVetri,incl,Ag,Ug) VALUES (" & ID & "," & mNrVetri & "," & VirgPunto(mIncl.ToString) & "," & VirgPunto(mArea.ToString) & "," & VirgPunto(mU.ToString) & ")"
         aCMD.ExecuteNonQuery()
         Try
             ' If this update fails, the descr column is taken to be missing. It is added and the
@@ -89,7 +89,7 @@ Public Class ClsTrasp
         End Try
         aCMD.Parameters.Clear()
         Try
-            aCMD.CommandText = "UPDATE finTrasp SET g=" & mg.ToString.VirgPunto & " WHERE IDfin=" & ID
+            aCMD.CommandText = "UPDATE finTrasp SET g=" & VirgPunto(mg.ToString) & " WHERE IDfin=" & ID
             aCMD.ExecuteNonQuery()
         Catch ex As Exception
 

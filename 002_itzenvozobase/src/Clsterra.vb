@@ -1,6 +1,6 @@
 Imports System.Collections.ObjectModel
 Imports System.Data.SQLite
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Windows.Forms
 Imports VB = Microsoft.VisualBasic
 Public Class ClsTerra

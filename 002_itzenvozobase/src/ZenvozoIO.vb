@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Data.SQLite
 
 ''' <summary>
@@ -89,7 +89,7 @@ Public NotInheritable Class ZenvozoIO
         ' it.
         percorsoDb = percorsoUte
 
-        conn = New System.Data.OleDb.OleDbConnection
+        conn = New OleDb.OleDbConnection
         conn.ConnectionString = StringaConn(TipoConn.OleDb, percorsoAppl & "\DATI\zenvozo.mdb", psswd)
         Try
             conn.Open()
@@ -263,7 +263,7 @@ Public NotInheritable Class ZenvozoIO
                         Dim iDmat As Integer = rs.Item(IDtab)
                         ' Each row is updated through a second command while the reader is still
                         ' open on the same connection.
-                        cmd.CommandText = "UPDATE " & tabella & " SET " & colDest & " = " & v.ToString.VirgPunto & " WHERE " & IDtab & "=" & iDmat
+                        cmd.CommandText = "UPDATE " & tabella & " SET " & colDest & " = " & VirgPunto(v.ToString) & " WHERE " & IDtab & "=" & iDmat
                         cmd.ExecuteNonQuery()
                     End If
                 Catch ex1 As Exception
@@ -631,7 +631,7 @@ Public NotInheritable Class ZenvozoIO
             With fi.giuntoTrasp
                 cmd.CommandText = ("INSERT INTO finGiunti " & _
                                 "(IDfin,tipo,psi,lungh,bMiglio) " & _
-                                "VALUES (" & IDfin & ",1," & .psi.ToString.VirgPunto & "," & .LunghTot.ToString.VirgPunto & "," & .bMiglio & ")")
+                                "VALUES (" & IDfin & ",1," & VirgPunto(.psi.ToString) & "," & VirgPunto(.LunghTot.ToString) & "," & .bMiglio & ")")
             End With
             cmd.ExecuteNonQuery()
         End If
@@ -642,7 +642,7 @@ Public NotInheritable Class ZenvozoIO
                 ' it only for type 1.
                 cmd.CommandText = ("INSERT INTO finGiunti " & _
                                 "(IDfin,tipo,psi,lungh) " & _
-                                "VALUES (" & IDfin & ",2," & .psi.ToString.VirgPunto & "," & .LunghTot.ToString.VirgPunto & ")")
+                                "VALUES (" & IDfin & ",2," & VirgPunto(.psi.ToString) & "," & VirgPunto(.LunghTot.ToString) & ")")
             End With
 
             cmd.ExecuteNonQuery()
@@ -671,27 +671,27 @@ Public NotInheritable Class ZenvozoIO
             ' Tables created before descr, tipoMat or tipoDato existed raise an error on the
             ' UPDATE. The catch adds the column, sets it on every row, then repeats the UPDATE.
             ' Any error is taken as a missing column, and a failing ALTER reaches the caller.
-            cmd.CommandText = ("UPDATE finTelai SET descr='" & tel.descr.Apo2 & "' WHERE IDfin=" & IDfin)
+            cmd.CommandText = ("UPDATE finTelai SET descr='" & Apo2(tel.descr) & "' WHERE IDfin=" & IDfin)
             cmd.ExecuteNonQuery()
         Catch ex As Exception
             cmd.CommandText = "ALTER TABLE finTelai ADD descr TEXT DEFAULT ''"
             cmd.ExecuteNonQuery()
             cmd.CommandText = "UPDATE finTelai SET descr='' "
             cmd.ExecuteNonQuery()
-            cmd.CommandText = ("UPDATE finTelai SET descr='" & tel.descr.Apo2 & "' WHERE IDfin=" & IDfin)
+            cmd.CommandText = ("UPDATE finTelai SET descr='" & Apo2(tel.descr) & "' WHERE IDfin=" & IDfin)
             cmd.ExecuteNonQuery()
         End Try
 
         With tel
             ' Af stores Area, and ApriFinTelai reads it back into Area.
             cmd.CommandText = "UPDATE finTelai SET mat = " & .IndMat & ", " & _
-                "spess = " & .Spess.ToString.VirgPunto & ", " & _
-                "AprE = " & .Afe.ToString.VirgPunto & ", " & _
-                "AprI = " & .Afi.ToString.VirgPunto & ", " & _
-                "AsvE = " & .Afde.ToString.VirgPunto & ", " & _
-                "AsvI = " & .Afdi.ToString.VirgPunto & ", " & _
-                "Af= " & .Area.ToString.VirgPunto & ", " & _
-                "Uf = " & .U.ToString.VirgPunto & _
+                "spess = " & VirgPunto(.Spess.ToString) & ", " & _
+                "AprE = " & VirgPunto(.Afe.ToString) & ", " & _
+                "AprI = " & VirgPunto(.Afi.ToString) & ", " & _
+                "AsvE = " & VirgPunto(.Afde.ToString) & ", " & _
+                "AsvI = " & VirgPunto(.Afdi.ToString) & ", " & _
+                "Af= " & VirgPunto(.Area.ToString) & ", " & _
+                "Uf = " & VirgPunto(.U.ToString) & _
                 " WHERE IDfin = " & IDfin
             cmd.ExecuteNonQuery()
             Try

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Public Class ClsGiunto
     Public descr, cat As String
     ''' <summary>

@@ -1,4 +1,4 @@
-Imports System.Data.OleDb
+Imports OleDb
 Imports System.Windows.Forms
 Public Class ClsIntercGas
     Public descr As String

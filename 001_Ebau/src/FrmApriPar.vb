@@ -17,10 +17,10 @@ Public Class FrmApriPar
         ' bDB=1 reads the pareti11552 table through ZenvozoIO.conn; any other value reads the
         ' user's pareti table through connUte.
         If bDB = 1 Then
-            cmd = New Data.OleDb.OleDbCommand With {.Connection = ZenvozoIO.conn}
+            cmd = New OleDb.OleDbCommand With {.Connection = ZenvozoIO.conn}
             sSql = "SELECT * FROM pareti11552 WHERE U>0 "
         Else
-            cmd = New Data.OleDb.OleDbCommand With {.Connection = connUte}
+            cmd = New OleDb.OleDbCommand With {.Connection = connUte}
             sSql = "SELECT * FROM pareti WHERE U>0 "
         End If
         Dim dr As OleDb.OleDbDataReader
@@ -109,9 +109,9 @@ Public Class FrmApriPar
             Dim cmd As OleDb.OleDbCommand
             Dim sCmd As String = "SELECT * FROM paretiMat WHERE IDpar=" & iPar & " ORDER BY nr"
             If bDB = 1 Then
-                cmd = New Data.OleDb.OleDbCommand With {.Connection = ZenvozoIO.conn, .CommandText = sCmd}
+                cmd = New OleDb.OleDbCommand With {.Connection = ZenvozoIO.conn, .CommandText = sCmd}
             Else
-                cmd = New Data.OleDb.OleDbCommand With {.Connection = connUte, .CommandText = sCmd}
+                cmd = New OleDb.OleDbCommand With {.Connection = connUte, .CommandText = sCmd}
             End If
             Dim dr As OleDb.OleDbDataReader
             ' If the query fails, the layer grid is left as it was.
@@ -154,7 +154,7 @@ Public Class FrmApriPar
         If MsgBox("Eliminare gli elementi selezionati?", MsgBoxStyle.YesNo, "Elimina") = MsgBoxResult.No Then Exit Sub
 
         'Elimina dal database gli elementi selezionati
-        Dim cmd = New Data.OleDb.OleDbCommand("", connUte)
+        Dim cmd = New OleDb.OleDbCommand("", connUte)
         Dim idPar As Integer
         ' Only rows whose checkbox column is ticked are processed. Each build-up is removed
         ' together with its layers.

@@ -78,7 +78,7 @@ Public Class FrmCp
                 Dim datareader As OleDbDataReader = cmdRead.ExecuteReader
                 cboPcm.Items.Clear()
                 While datareader.Read
-                    Dim dx As New ClsCboItem(datareader("descr").ToString, datareader("ID"))
+                    Dim dx As New ClsCboItem(datareader("descr").ToString, CInt(datareader("ID")))
                     cboPcm.Items.Add(dx)
                 End While
                 datareader.Close()
@@ -89,7 +89,7 @@ Public Class FrmCp
                 Dim datareader As OleDbDataReader = cmdRead.ExecuteReader
                 cboPcm.Items.Clear()
                 While datareader.Read
-                    Dim dx As New ClsCboItem(datareader("descr").ToString, datareader("ID"))
+                    Dim dx As New ClsCboItem(datareader("descr").ToString, CInt(datareader("ID")))
                     cboPcm.Items.Add(dx)
                 End While
                 datareader.Close()

@@ -272,8 +272,8 @@ Public Class FrmMainPan
                 Case "ndRelProg"
                     ' parete is cleared here, unlike the per-structure "Relazione" branch below,
                     ' which sets it.
-                    FrmRel.parete = Nothing
-                    FrmRel.Show()
+                    FrmSelRel.parete = Nothing
+                    FrmSelRel.Show()
                     Exit Sub
                 Case Else
                     Exit Sub

@@ -66,6 +66,9 @@ Public Class FrmRtfRep
         InitializeComponent()
 
         Inizializza(Me)
+        ' Linux has no fonts PDFsharp can find by itself: the preview's layout and the PDF export
+        ' both need this resolver.
+        If PdfSharp.Fonts.GlobalFontSettings.FontResolver Is Nothing Then PdfSharp.Fonts.GlobalFontSettings.FontResolver = New LiberationFontResolver
 
         ' The preview starts at the panel's size and is anchored on all sides, so it follows the
         ' panel when the window is resized.
@@ -339,12 +342,12 @@ Public Class FrmRtfRep
         ' print a symbol followed by its subscript.
         For i As Integer = 1 To 21
             t.AddRow()
-            t(i, 0).AddParagraph(Tlegenda(i - 1)("Grandezza").ToString)
-            t(i, 1).AddParagraph().AddFormattedText(Tlegenda(i - 1)("Simbolo").ToString, _
-                                                    New Font(Tlegenda(i - 1)("Font").ToString)) _
-                                                    .AddFormattedText(Tlegenda(i - 1)("Pedice").ToString, _
+            t(i, 0).AddParagraph(Tlegenda.Rows(i - 1)("Grandezza").ToString)
+            t(i, 1).AddParagraph().AddFormattedText(Tlegenda.Rows(i - 1)("Simbolo").ToString, _
+                                                    New Font(Tlegenda.Rows(i - 1)("Font").ToString)) _
+                                                    .AddFormattedText(Tlegenda.Rows(i - 1)("Pedice").ToString, _
                                                     New Font("Arial") With {.Subscript = True})
-            t(i, 2).AddParagraph(Tlegenda(i - 1)("Unità di misura").ToString)
+            t(i, 2).AddParagraph(Tlegenda.Rows(i - 1)("Unità di misura").ToString)
         Next
 
         'Inserisco una riga di separazione che poi verrà resa invisibile
@@ -355,16 +358,16 @@ Public Class FrmRtfRep
             ' Rows 23 to 27 read legend rows 22 to 26. Legend row 21 is never printed, and table
             ' row 22 is the empty spacer.
             t.AddRow()
-            t(i, 0).AddParagraph(Tlegenda(i - 1)("Grandezza").ToString)
+            t(i, 0).AddParagraph(Tlegenda.Rows(i - 1)("Grandezza").ToString)
             ' The Colore text is looked up in ColRW, so it must be ColRWverde, ColRWrosso or
             ' ColRWgrigio75.
-            Dim col As Color = ColRW(Tlegenda(i - 1)("Colore").ToString)
+            Dim col As Color = ColRW(Tlegenda.Rows(i - 1)("Colore").ToString)
             ' These rows print a single glyph from the code point in the Unicode column, at 16 pt
             ' in the listed colour.
-            t(i, 1).AddParagraph().AddFormattedText(ChrW(Tlegenda(i - 1)("Unicode")), _
-                                                    New Font(Tlegenda(i - 1)("Font").ToString) _
+            t(i, 1).AddParagraph().AddFormattedText(ChrW(Tlegenda.Rows(i - 1)("Unicode")), _
+                                                    New Font(Tlegenda.Rows(i - 1)("Font").ToString) _
                                                     With {.Size = 16, .Color = col})
-            t(i, 2).AddParagraph(Tlegenda(i - 1)("Unità di misura").ToString)
+            t(i, 2).AddParagraph(Tlegenda.Rows(i - 1)("Unità di misura").ToString)
         Next
 
         ' Rows 12 and 22 lose their borders and shading so they read as gaps. Row 12 still prints
@@ -477,11 +480,11 @@ Public Class FrmRtfRep
         r.Format.Font.Color = Colors.White
         For i As Integer = 1 To 3
             ' The headings take the first three legend rows directly by position.
-            r(i).AddParagraph().AddFormattedText(Tlegenda(i - 1)("Simbolo").ToString, _
-                                                    New Font(Tlegenda(i - 1)("Font").ToString)) _
-                                                    .AddFormattedText(Tlegenda(i - 1)("Pedice").ToString, _
+            r(i).AddParagraph().AddFormattedText(Tlegenda.Rows(i - 1)("Simbolo").ToString, _
+                                                    New Font(Tlegenda.Rows(i - 1)("Font").ToString)) _
+                                                    .AddFormattedText(Tlegenda.Rows(i - 1)("Pedice").ToString, _
                                                     New Font("Arial") With {.Subscript = True}) _
-                                                    .AddFormattedText(vbCrLf & "[" & Tlegenda(i - 1)("Unità di misura").ToString & "]", New Font("Arial") With {.Subscript = False})
+                                                    .AddFormattedText(vbCrLf & "[" & Tlegenda.Rows(i - 1)("Unità di misura").ToString & "]", New Font("Arial") With {.Subscript = False})
         Next
         r(4).AddParagraph("Oriz.")
         r(5).AddParagraph("S")

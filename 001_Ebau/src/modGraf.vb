@@ -670,6 +670,50 @@ Module modGraf
     '***************************************************************
     '***************************************************************
     ''' <summary>
+    ''' Frame of the hourly charts of ClsGlaserOra: the hours of day indGiorno of month indMese and
+    ''' of the n days after it (iIni..iFin, hours 1..8760 of the hourly climate), a line every 6
+    ''' hours, and for each quantity with bGraf(k) = 1 its scale in pixels per unit and its limits.
+    ''' A value v is then drawn at y = bordoY + (valMax(k) - v) * scala(k).
+    ''' </summary>
+    Public Sub InitG(ByRef imp As ClsImpGraf, ByRef g As Graphics, ByVal indMese As Integer, ByVal indGiorno As Integer,
+                     ByVal dimX As Integer, ByVal dimY As Integer, ByVal n As Integer)
+        Dim objFont As New Font("MS Sans Serif", 7)
+        ' Same colours as the curves: 1 temperature, 3 relative humidity, 4 condensate, 5 radiation.
+        Dim colori() As Brush = {Brushes.Black, Brushes.Red, Brushes.Black, Brushes.Green, Brushes.Blue, Brushes.Orange}
+        Dim giorno As Integer = indGiorno
+        For i As Integer = 1 To indMese - 1
+            giorno += GiorniMese(i)
+        Next
+        With imp
+            .bordoX = 40 : .bordoY = 15
+            .iIni = 24 * (giorno - 1) + 1
+            .iFin = .iIni + 24 * (n + 1) - 1
+            .dx = CSng((dimX - 2 * .bordoX) / (.iFin - .iIni))
+            Dim h As Single = dimY - 2 * .bordoY
+            g.Clear(Color.White)
+            g.DrawRectangle(Pens.Black, .bordoX, .bordoY, dimX - 2 * .bordoX, h)
+            ' Point iIni + i is hour i Mod 24 of its day.
+            For i As Integer = 0 To .iFin - .iIni Step 6
+                g.DrawLine(Pens.LightGray, .bordoX + i * .dx, .bordoY, .bordoX + i * .dx, .bordoY + h)
+                g.DrawString((i Mod 24).ToString, objFont, Brushes.Black, .bordoX + i * .dx - 4, .bordoY + h + 2)
+            Next
+            ' The first scale is written on the left, the others on the right.
+            Dim xTesto As Single = 2
+            For k As Integer = 1 To .bGraf.Length - 1
+                If .bGraf(k) = 1 Then
+                    .scala(k) = h / (.valMax(k) - .valMin(k))
+                    g.DrawString(.valMax(k).ToString("0.#"), objFont, colori(k), xTesto, .bordoY - 6)
+                    g.DrawString(.valMin(k).ToString("0.#"), objFont, colori(k), xTesto, .bordoY + h - 6)
+                    xTesto = dimX - .bordoX + 2
+                End If
+            Next
+        End With
+        objFont.Dispose()
+    End Sub
+    '***************************************************************
+    '***************************************************************
+    '***************************************************************
+    ''' <summary>
     ''' Disegna nella picture box il grafico della temperatura tipo dei componenti di involucro del locale
     ''' </summary>
     ''' <param name="cht">Chart</param>

@@ -8,6 +8,10 @@ Module modPan
     Public MaLim As Double = 0.5
     Public Nt As Integer = 24 * 365
     ''' <summary>
+    ''' Set by FrmSplash from the access code entered: 1 for the RW code, 0 for the user code.
+    ''' </summary>
+    Public config As Byte
+    ''' <summary>
     ''' A description's array position is the index callers pass to TipoProgDescr, so inserting or
     ''' reordering entries changes the text returned for existing indices.
     ''' </summary>
@@ -274,5 +278,32 @@ Module modPan
             Return mOrientDescr(index)
         End If
     End Function
+
+    ''' <summary>
+    ''' Opens frm inside the main window, as an MDI child sized to its child area (MisuraInt).
+    ''' </summary>
+    Public Sub Inizializza(ByRef frm As Form)
+        frm.MdiParent = My.Forms.FrmMainPan
+        frm.Size = My.Forms.FrmMainPan.MisuraInt
+    End Sub
+
+    ''' <summary>
+    ''' Codes compared by FrmControTerra: BsupE as in mTipoAmbDescr, Orient as in mOrientDescr, and
+    ''' ClsTerra.TipoScherm (0 sheltered, 1 medium, 2 exposed).
+    ''' </summary>
+    Public Class MyEnum
+        Public Enum BordoEdificio
+            TERRA = 2
+            VESPAIO = 3
+        End Enum
+        Public Enum Orientamento
+            Nord = 5
+        End Enum
+        Public Enum TipoScherm
+            PROTETTO = 0
+            MEDIO = 1
+            ESPOSTO = 2
+        End Enum
+    End Class
 
 End Module

@@ -58,6 +58,8 @@ Public NotInheritable Class ZenvozoIO
     Enum TipoConn
         OleDb = 1
         Sqlite = 2
+        ACCESS = 1
+        JET = 1
     End Enum
 
     ''' <summary>

@@ -1,0 +1,2 @@
+Public Class FrmClima
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmDatiEdif
+End Class

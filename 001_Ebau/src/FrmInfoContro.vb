@@ -1,0 +1,2 @@
+Public Class FrmInfoContro
+End Class

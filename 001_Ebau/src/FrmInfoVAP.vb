@@ -1,0 +1,2 @@
+Public Class FrmInfoVAP
+End Class

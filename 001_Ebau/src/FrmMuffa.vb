@@ -1,0 +1,3 @@
+Public Class FrmMuffa
+    Public parete As ClsParetePan
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmParete
+    Public parete As ClsParetePan
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmPress
+    Public parete As ClsParetePan
+End Class

@@ -1,0 +1,2 @@
+Public Class FrmProg
+End Class

@@ -1,0 +1,3 @@
+Public Class FrmTempest
+    Public parete As ClsParetePan
+End Class

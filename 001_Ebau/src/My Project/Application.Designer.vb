@@ -1,0 +1,27 @@
+'------------------------------------------------------------------------------
+' Impostazioni del framework applicativo (Application.myapp): FrmSplash è il form di avvio
+' (non la SplashScreen del framework: chiede il codice e apre lei FrmMainPan); il programma
+' termina quando si chiude l'ultimo form.
+'------------------------------------------------------------------------------
+Option Strict On
+Option Explicit On
+
+Namespace My
+
+    Partial Friend Class MyApplication
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
+        Public Sub New()
+            MyBase.New(Global.Microsoft.VisualBasic.ApplicationServices.AuthenticationMode.Windows)
+            Me.IsSingleInstance = False
+            Me.EnableVisualStyles = True
+            Me.SaveMySettingsOnExit = True
+            Me.ShutdownStyle = Global.Microsoft.VisualBasic.ApplicationServices.ShutdownMode.AfterAllFormsClose
+        End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.Ebau.FrmSplash
+        End Sub
+    End Class
+End Namespace

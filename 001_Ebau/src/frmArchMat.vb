@@ -1,0 +1,2 @@
+Public Class frmArchMat
+End Class

@@ -1,0 +1,2 @@
+Public Class frmInfoAsciug
+End Class

@@ -195,9 +195,8 @@ Public Class ClsPareteTermica
         Next
     End Sub
     ''' <summary>
-    ''' ParInerz is shared by both calls, so YieEst must be read before the second call overwrites
-    ''' its results. Yie comes from the second-piece resistances, ChiInt and ChiEst from the main
-    ''' ones.
+    ''' Each call fills its own set of ParInerz (summer, then winter), so the report reads both.
+    ''' Yie comes from the second-piece resistances, ChiInt and ChiEst from the main ones.
     ''' </summary>
     Public Overridable Sub CalcF()
         ParInerz.CalcF(materiali, mUest, mRsiEst, mRseEst, 1)

@@ -105,8 +105,9 @@ Namespace OleDb
         Inherits DbCommand
 
         Private mConn As OleDbConnection
-        ' Holds the parameters only; each execution runs a fresh SQLite command.
-        Private ReadOnly mPar As New SQLiteCommand
+        Private ReadOnly mPar As New OleDbParameterCollection
+        ' Parameters added through the DbCommand base type (CreateParameter, Parameters.Add).
+        Private ReadOnly mParDb As New SQLiteCommand
 
         Public Sub New()
         End Sub
@@ -140,15 +141,15 @@ Namespace OleDb
             End Set
         End Property
 
-        Public Shadows ReadOnly Property Parameters As SQLiteParameterCollection
+        Public Shadows ReadOnly Property Parameters As OleDbParameterCollection
             Get
-                Return mPar.Parameters
+                Return mPar
             End Get
         End Property
 
         Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
             Get
-                Return mPar.Parameters
+                Return mParDb.Parameters
             End Get
         End Property
 
@@ -189,8 +190,10 @@ Namespace OleDb
                 i += 1
             End While
             Dim cmd As New SQLiteCommand(sql.ToString, mConn.Inner)
-            For j As Integer = 0 To mPar.Parameters.Count - 1
-                cmd.Parameters.AddWithValue("@p" & j, mPar.Parameters(j).Value)
+            Dim valori As List(Of Object) = mPar.Valori
+            If valori.Count = 0 Then valori = mParDb.Parameters.Cast(Of SQLiteParameter).Select(Function(p) p.Value).ToList
+            For j As Integer = 0 To valori.Count - 1
+                cmd.Parameters.AddWithValue("@p" & j, valori(j))
             Next
             Return cmd
         End Function
@@ -226,6 +229,26 @@ Namespace OleDb
         Protected Overrides Function CreateDbParameter() As DbParameter
             Return New SQLiteParameter
         End Function
+    End Class
+
+    ''' <summary>Parameters in the order they are added; like Jet, their names don't matter.</summary>
+    Public Class OleDbParameterCollection
+        Friend ReadOnly Valori As New List(Of Object)
+
+        Public Function AddWithValue(parameterName As String, value As Object) As SQLiteParameter
+            Valori.Add(value)
+            Return New SQLiteParameter(parameterName, value)
+        End Function
+
+        Public Sub Clear()
+            Valori.Clear()
+        End Sub
+
+        Public ReadOnly Property Count As Integer
+            Get
+                Return Valori.Count
+            End Get
+        End Property
     End Class
 
     Public Class OleDbDataReader

@@ -1,0 +1,38 @@
+''' <summary>
+''' Avvio del programma per le prove, dietro il codice d'accesso: le connessioni che apre modIO.ImpostaDB
+''' (chiamata dal costruttore di FrmSplash) sui database costruiti accanto alle prove, poi la finestra principale creata direttamente.
+''' </summary>
+Public Module AppProva
+    Private bAvviato As Boolean
+
+    Public Sub Avvia()
+        If bAvviato Then Return
+        bAvviato = True
+        ' Cartella utente propria delle prove, così RWU.mdb è copiato dal modello a ogni esecuzione.
+        Dim home As String = IO.Path.Combine(IO.Path.GetTempPath(), "ebau_home_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(home)
+        Environment.SetEnvironmentVariable("HOME", home)
+        modIO.ImpostaDB()
+    End Sub
+
+    ''' <summary>
+    ''' La finestra principale (istanza predefinita), creata senza mostrarla: il suo Load aprirebbe come progetto
+    ''' la riga di comando del processo di prova.
+    ''' </summary>
+    Public Function Principale() As FrmMainPan
+        Avvia()
+        Dim frm As FrmMainPan = Global.Ebau.My.MyProject.Forms.FrmMainPan
+        frm.CreateControl()
+        Return frm
+    End Function
+
+    ''' <summary>Nodo dell'albero del progetto con il testo dato (ricerca in profondità).</summary>
+    Public Function Nodo(frm As FrmMainPan, testo As String, Optional padre As TreeNodeCollection = Nothing) As TreeNode
+        For Each n As TreeNode In If(padre, frm.TrvProg.Nodes)
+            If n.Text = testo Then Return n
+            Dim f As TreeNode = Nodo(frm, testo, n.Nodes)
+            If f IsNot Nothing Then Return f
+        Next
+        Return Nothing
+    End Function
+End Module

@@ -8,11 +8,19 @@ Public Module AppProva
     Public Sub Avvia()
         If bAvviato Then Return
         bAvviato = True
-        ' Cartella utente propria delle prove, così RWU.mdb è copiato dal modello a ogni esecuzione.
-        Dim home As String = IO.Path.Combine(IO.Path.GetTempPath(), "ebau_home_" & Guid.NewGuid.ToString("N"))
-        IO.Directory.CreateDirectory(home)
-        Environment.SetEnvironmentVariable("HOME", home)
         modIO.ImpostaDB()
+        ' Archivi utente nuovi, copiati dai modelli in una cartella propria delle prove (Mono fissa
+        ' Documenti all'avvio del processo).
+        Dim ute As String = IO.Path.Combine(IO.Path.GetTempPath(), "ebau_ute_" & Guid.NewGuid.ToString("N"))
+        IO.Directory.CreateDirectory(ute)
+        modIO.connUte.Close()
+        ZenvozoIO.connUte.Close()
+        ZenvozoIO.percorsoUte = ute
+        IO.File.Copy(ZenvozoIO.percorsoAppl & "/DATI/RWU.mdb", ute & "/RWU.mdb")
+        modIO.connUte = New OleDbConnection(ZenvozoIO.StringaConn(ZenvozoIO.TipoConn.ACCESS, ute & "/RWU.mdb", ""))
+        modIO.connUte.Open()
+        ZenvozoIO.percorsoDb = ute
+        ZenvozoIO.ApriConnUte()
     End Sub
 
     ''' <summary>

@@ -213,7 +213,6 @@ Partial Class FrmCp
         Me.colTemp.DefaultCellStyle = DataGridViewCellStyle3
         Me.colTemp.HeaderText = "Temperatura [°C]"
         Me.colTemp.Name = "colTemp"
-        Me.colTemp.ReadOnly = True
         '
         'colCp
         '
@@ -222,7 +221,6 @@ Partial Class FrmCp
         Me.colCp.DefaultCellStyle = DataGridViewCellStyle4
         Me.colCp.HeaderText = "Calore specifico [kJ/kgK] (temperatura ascendente) "
         Me.colCp.Name = "colCp"
-        Me.colCp.ReadOnly = True
         Me.colCp.Width = 110
         '
         'colCpDes
@@ -232,7 +230,6 @@ Partial Class FrmCp
         Me.colCpDes.DefaultCellStyle = DataGridViewCellStyle5
         Me.colCpDes.HeaderText = "Calore specifico [kJ/kgK] (temperatura discendente) "
         Me.colCpDes.Name = "colCpDes"
-        Me.colCpDes.ReadOnly = True
         Me.colCpDes.Width = 110
         '
         'FrmCp

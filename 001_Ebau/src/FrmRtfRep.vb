@@ -109,10 +109,10 @@ Public Class FrmRtfRep
         ' The renderers write all colours as CMYK.
         Dim doc As New Document With {.UseCmykColor = True}
 
+        sec = doc.AddSection
+
         'Definisce stili doc
         DefinisciStili(doc)
-
-        sec = doc.AddSection
 
         ' *********************************************************************
         ' ***  INTRO 
@@ -716,7 +716,9 @@ Public Class FrmRtfRep
         ' The picture is referenced by path and read only when the document is rendered, which
         ' includes later exports. The name carries the structure's index so a multi-structure
         ' report keeps one file per structure.
-        Dim PercFile As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\graf" & Prog.Pareti.IndexOf(parete) & ".png"
+        ' The chart files are written by GDI+ in native code, which MONO_IOMAP does not reach, so
+        ' their names take "/" (Windows accepts it too); the same holds for the other charts.
+        Dim PercFile As String = My.Computer.FileSystem.SpecialDirectories.Temp & "/graf" & Prog.Pareti.IndexOf(parete) & ".png"
         Grafico(Nothing, parete, 10, 20, 10, 20, 1, PercFile, 175, 175, 100)
 
         r(0).AddParagraph.Format.Alignment = ParagraphAlignment.Center
@@ -1245,9 +1247,9 @@ Public Class FrmRtfRep
         ' before rendering.
         For Each nrMese As Integer In {10, 11, 12, 1, 2, 3, 4, 5, 6, 7, 8, 9}
             If par.Parete.bGrafMese(nrMese) = 1 Then
-                GrafGlaser(nrMese, Nothing, par, PercFile & "\press" & nrMese & "-" & nrParete & ".png", 500, 250)
+                GrafGlaser(nrMese, Nothing, par, PercFile & "/press" & nrMese & "-" & nrParete & ".png", 500, 250)
                 sec.AddParagraph(UCase(Mese(nrMese))).AddLineBreak()
-                sec.LastParagraph.AddImage(PercFile & "\press" & nrMese & "-" & nrParete & ".png")
+                sec.LastParagraph.AddImage(PercFile & "/press" & nrMese & "-" & nrParete & ".png")
                 sec.LastParagraph.Format.Alignment = ParagraphAlignment.Center
                 sec.LastParagraph.Format.Font.Bold = True
                 sec.AddParagraph()
@@ -1296,12 +1298,12 @@ Public Class FrmRtfRep
             GrafInterf(picInterf, par, 10, 10, 10, 20)
             ' picInterf is the form's hidden picture box, used as a drawing surface for both calls
             ' above. Its Image is saved as the file the paragraph below references.
-            picInterf.Image.Save(PercFile & "\interfacce" & nrParete & ".jpg", ImageFormat.Jpeg)
+            picInterf.Image.Save(PercFile & "/interfacce" & nrParete & ".jpg", ImageFormat.Jpeg)
 
             Dim p As Paragraph = sec.AddParagraph
 
             p.Format.Alignment = ParagraphAlignment.Center
-            p.AddImage(PercFile & "\interfacce" & nrParete & ".jpg")
+            p.AddImage(PercFile & "/interfacce" & nrParete & ".jpg")
             sec.AddParagraph()
 
             ScriviTabCond(sec, par)
@@ -1340,9 +1342,9 @@ Public Class FrmRtfRep
             sec.AddParagraph()
 
             'Grafico andamento condensa
-            GraficoCond(Nothing, par, PercFile & "\cond" & nrParete & ".png", 500, 250)
+            GraficoCond(Nothing, par, PercFile & "/cond" & nrParete & ".png", 500, 250)
             sec.AddParagraph().Format.Alignment = ParagraphAlignment.Center
-            sec.LastParagraph.AddImage(PercFile & "\cond" & nrParete & ".png")
+            sec.LastParagraph.AddImage(PercFile & "/cond" & nrParete & ".png")
 
             sec.AddParagraph()
             sec.AddParagraph().Format.Alignment = ParagraphAlignment.Center
@@ -1534,7 +1536,7 @@ Public Class FrmRtfRep
         ' The chart cell spans all four rows. Each right-hand row is a label set apart by the
         ' colour of its bottom border.
         r(0).MergeDown = 3
-        Dim NomeFile As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\te.png"
+        Dim NomeFile As String = My.Computer.FileSystem.SpecialDirectories.Temp & "/te" & Prog.Pareti.IndexOf(parete) & ".png"
 
         GraficoTE(Nothing, par, NomeFile, 400, 250)
 
@@ -1614,9 +1616,9 @@ Public Class FrmRtfRep
             FrmAsciug.GrafCond(par)
 
             sec.AddParagraph()
-            FrmAsciug.picCond.Image.Save(PercFile & "\asciug.png", ImageFormat.Jpeg)
+            FrmAsciug.picCond.Image.Save(PercFile & "/asciug" & Prog.Pareti.IndexOf(parete) & ".png", ImageFormat.Jpeg)
             sec.AddParagraph().Format.Alignment = ParagraphAlignment.Center
-            sec.LastParagraph.AddImage(PercFile & "\asciug.png")
+            sec.LastParagraph.AddImage(PercFile & "/asciug" & Prog.Pareti.IndexOf(parete) & ".png")
             sec.AddParagraph()
             sec.AddPageBreak()
         End If
@@ -1655,12 +1657,14 @@ Public Class FrmRtfRep
     Private Sub DefinisciStili(ByVal doc As MigraDoc.DocumentObjectModel.Document)
 
         'Stili pagina
-        doc.DefaultPageSetup.TopMargin = "2.5cm"
-        doc.DefaultPageSetup.BottomMargin = "2cm"
+        ' MigraDoc 6 refuses changes to DefaultPageSetup: the margins go on the section's own copy.
+        sec.PageSetup = doc.DefaultPageSetup.Clone
+        sec.PageSetup.TopMargin = "2.5cm"
+        sec.PageSetup.BottomMargin = "2cm"
         ' Most tables here sum their columns to 17 cm, so changing the side margins changes the
         ' room they have.
-        doc.DefaultPageSetup.RightMargin = "2cm"
-        doc.DefaultPageSetup.LeftMargin = "2cm"
+        sec.PageSetup.RightMargin = "2cm"
+        sec.PageSetup.LeftMargin = "2cm"
 
         ' Definisco lo stile normale
         Dim StileNorm As Style = doc.Styles("Normal")

@@ -36,6 +36,8 @@ Public Class FrmSelRel
     Private Sub FrmSelRel_Activated(sender As Object, e As EventArgs) Handles Me.Activated
         ' A parete not in Prog.Pareti leaves every section enabled.
         If Prog.Pareti.IndexOf(parete) < 0 Then
+            ' The instance is kept after a single-structure run, which disabled these boxes.
+            For Each chk In {chkDatiProg, chkElencoPar, chkCond, chkTempest} : chk.Enabled = True : Next
             ' Unchecking first makes CheckedChanged fire even when the box is already checked, so
             ' the L10 set is reapplied on every activation.
             Me.ChkSelL10.Checked = False : Me.ChkSelL10.Checked = True

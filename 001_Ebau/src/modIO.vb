@@ -76,6 +76,10 @@ Module modIO
         Catch exc As Exception
             MessageBox.Show(exc.Message)
         End Try
+        ' The library's SQLite user database (FrmCp's Cp curves), in the same user folder; a
+        ' missing one is copied from DATI\zenvozoU.db.
+        ZenvozoIO.percorsoDb = ZenvozoIO.percorsoUte
+        ZenvozoIO.ApriConnUte()
     End Sub
 
     Public Sub ApriConnUte()

@@ -682,7 +682,9 @@ Public Class ClsCondSup
             mBsupI = 0 ' default su baxtm di sicurezza
         End Try
         rsDati.Close()
-        CalcFattTemp()
+        ' Through the setter, so the class's vapour pressure bounds follow the loaded class; it runs
+        ' CalcFattTemp.
+        IndClass = mIndClass
         ' The ground data is read only when the outer side is ground or veranda.
         If mBsupE = 2 Or mBsupE = 3 Then controTerra.Apri(cnn, ID, 0)
     End Sub
@@ -737,7 +739,7 @@ Public Class ClsCondSup
             mBsupI = 0 ' default su baxtm di sicurezza
         End Try
         rsDati.Close()
-        CalcFattTemp()
+        IndClass = mIndClass
         If mBsupE = 2 Or mBsupE = 3 Then controTerra.Apri(cnn, ID, 0)
     End Sub
     ''' <summary>

@@ -197,7 +197,7 @@ Public Class FrmAsciug
         If VAP.MaMax >= MaLim Then
             Pn1.Width = 2
             Pn1.Color = ColRosso
-            y0 = bordoAlto + dimRetV - MaLim / 2 * dimRetV / y
+            y0 = bordoAlto + dimRetV - MaLim * dimRetV / y
             w.DrawLine(Pn1, bordoSx, y0, bordoSx + dimRetD, y0)
             Pn1.Width = 2
             w.DrawString("500", Fnt, New SolidBrush(Pn1.Color), bordoSx + dimRetD + 4, y0 - Fnt.Height / 2, sf)

@@ -224,6 +224,8 @@ Public Class FrmApriPar
         If rbt.Checked Then
             ' The Tag ("0" or "1") becomes the database selector bDB.
             bDB = CType(rbt.Tag, Byte)
+            ' Elimina deletes from the user archive, so it is hidden while the catalogue is shown.
+            btnElim.Visible = bDB <> 1
             iIni = 0
             btnPrec.Enabled = False
             AggiornaPar()

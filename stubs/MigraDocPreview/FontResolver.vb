@@ -1,3 +1,5 @@
+' STAND-IN for the fonts PDFsharp finds by itself on Windows: a font resolver that serves every
+' family from Debian's fonts-liberation2 (Liberation Sans, metric-compatible with Arial).
 Imports PdfSharp.Fonts
 
 Namespace MigraDoc.Rendering.Forms

@@ -34,6 +34,23 @@ Public Module AppProva
         Return frm
     End Function
 
+    ''' <summary>
+    ''' Progetto nuovo nella finestra principale, con il clima di Milano se milano.
+    ''' </summary>
+    Public Sub NuovoProgetto(Optional milano As Boolean = True)
+        Principale()
+        modPan.Prog = New ClsProgPan
+        If milano Then modPan.Prog.Clima.Sigla = "MI" : modPan.Prog.Clima.IDcomune = 3
+    End Sub
+
+    ''' <summary>
+    ''' Chiama un membro non pubblico (gestore d'evento, OnLoad, OnActivated, OnClick): le figlie MDI della finestra
+    ''' principale non mostrata non ricevono eventi né clic.
+    ''' </summary>
+    Public Sub Invoca(oggetto As Object, metodo As String, ParamArray argomenti() As Object)
+        oggetto.GetType.GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oggetto, argomenti)
+    End Sub
+
     ''' <summary>Nodo dell'albero del progetto con il testo dato (ricerca in profondità).</summary>
     Public Function Nodo(frm As FrmMainPan, testo As String, Optional padre As TreeNodeCollection = Nothing) As TreeNode
         For Each n As TreeNode In If(padre, frm.TrvProg.Nodes)

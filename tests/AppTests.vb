@@ -2,6 +2,7 @@ Public Class AppTests
 
     ''' <summary>Un materiale del catalogo principale, letto come lo legge ClsMateriale.</summary>
     Public Shared Function Materiale(cat As String, ID As Integer, spess As Double) As ClsMateriale
+        AppProva.Avvia()
         Dim m As New ClsMateriale With {.cat = cat}
         m.Apri(ZenvozoIO.conn, ID, "UNI 10351")
         m.Spess = spess

@@ -1,5 +1,4 @@
 Imports System.Data.SQLite
-Imports System.Reflection
 
 ''' <summary>
 ''' Archivio materiali (frmArchMat con FrmCarDinaMat e FrmCp) e salvataggio delle strutture del progetto
@@ -77,7 +76,7 @@ Public Class ArchivioTests
         frm.cboCat.SelectedItem = "ISO"
         frm.cboMat.SelectedItem = frm.cboMat.Items.Cast(Of ClsCboItem).Single(Function(x) x.testo = "Fibra di legno" & sfx)
         ' Figlia della finestra principale, che nelle prove non è mostrata: il bottone non si vede, si chiama il suo gestore.
-        GetType(FrmParete).GetMethod("BtnAggMat_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm.btnAggMat, EventArgs.Empty})
+        AppProva.Invoca(frm, "BtnAggMat_Click", frm.btnAggMat, EventArgs.Empty)
         frm.Dispose()
 
         Dim m As ClsMateriale = Assert.Single(par.materiali)
@@ -113,7 +112,7 @@ Public Class ArchivioTests
         Dim modificabile As Boolean, letti, dopo As Double()()
         AllApertura(Of FrmCp)(Sub(d)
                                   ' Sotto Mono senza window manager Activated può mancare: è lui che sceglie selMat.
-                                  If d.cboPcm.SelectedIndex < 0 Then GetType(FrmCp).GetMethod("FrmCp_Activated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(d, {d, EventArgs.Empty})
+                                  If d.cboPcm.SelectedIndex < 0 Then AppProva.Invoca(d, "FrmCp_Activated", d, EventArgs.Empty)
                                   modificabile = Not d.grdCp(1, 0).ReadOnly
                                   letti = Punti(d.grdCp)
                                   ' Un secondo punto a 23 °C: frmTdoppia fa scegliere quale tenere.

@@ -3,10 +3,6 @@
 ''' </summary>
 Public Class ProgettoTests
 
-    Private Shared Sub Invoca(oggetto As Object, metodo As String, ParamArray argomenti() As Object)
-        oggetto.GetType.GetMethod(metodo, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(oggetto, argomenti)
-    End Sub
-
     ''' <summary>
     ''' Il nodo scelto come lo sceglie l'utente, poi il Load della scheda che il nodo mostra: la finestra principale non
     ''' mostrata non ha handle, quindi AfterSelect si invoca, e sotto Mono le sue figlie MDI non si caricano da sole.
@@ -15,9 +11,9 @@ Public Class ProgettoTests
         Dim frm As FrmMainPan = AppProva.Principale()
         ' Un'istanza nuova, come dopo la chiusura fatta da PulisciForm.
         scheda().Dispose()
-        Invoca(frm, "TrvProg_AfterSelect", frm.TrvProg, New TreeViewEventArgs(AppProva.Nodo(frm, testo), TreeViewAction.ByMouse))
+        AppProva.Invoca(frm, "TrvProg_AfterSelect", frm.TrvProg, New TreeViewEventArgs(AppProva.Nodo(frm, testo), TreeViewAction.ByMouse))
         Dim s As T = scheda()
-        Invoca(s, s.Name & "_Load", s, EventArgs.Empty)
+        AppProva.Invoca(s, s.Name & "_Load", s, EventArgs.Empty)
         Return s
     End Function
 
@@ -29,15 +25,9 @@ Public Class ProgettoTests
         Return par
     End Function
 
-    Private Shared Sub NuovoProgetto(Optional milano As Boolean = True)
-        AppProva.Principale()
-        modPan.Prog = New ClsProgPan
-        If milano Then modPan.Prog.Clima.Sigla = "MI" : modPan.Prog.Clima.IDcomune = 3
-    End Sub
-
     <Fact>
     Public Sub IlComuneSceltoImpostaIlClimaESbloccaLAlbero()
-        NuovoProgetto(False)
+        AppProva.NuovoProgetto(False)
         Dim clima As ClsClima = modPan.Prog.Clima
         Dim par As ClsParetePan = Parete()
         Dim fc As FrmClima = Apri("Dati climatici esterni", Function() Global.Ebau.My.MyProject.Forms.FrmClima)
@@ -58,7 +48,7 @@ Public Class ProgettoTests
 
     <Fact>
     Public Sub LaClasseDiUmiditaDaIMesiCriticiAncheAllePareti()
-        NuovoProgetto()
+        AppProva.NuovoProgetto()
         Dim segue As ClsParetePan = Parete(), propria As ClsParetePan = Parete()
         propria.CondSup.bDefault = 0
         Dim fi As FrmClimaInt = Apri("Dati climatici interni", Function() Global.Ebau.My.MyProject.Forms.FrmClimaInt)
@@ -79,7 +69,7 @@ Public Class ProgettoTests
 
     <Fact>
     Public Sub DatiDelProgettoEdificioECondizioniInterneSalvatiERiaperti()
-        NuovoProgetto()
+        AppProva.NuovoProgetto()
         With Apri("Dati del progetto", Function() Global.Ebau.My.MyProject.Forms.FrmProg)
             .txtDescr.Text = "Casa Rossi"
             .txtCommittente.Text = "Mario Rossi"
@@ -99,7 +89,7 @@ Public Class ProgettoTests
         Dim cn As OleDbConnection = Db.Apri(file)
         modPan.Prog.Salva(cn)
         cn.Close()
-        NuovoProgetto(False)
+        AppProva.NuovoProgetto(False)
         cn = Db.Apri(file)
         modPan.Prog.Apri(cn)
         cn.Close()

@@ -9,9 +9,8 @@ Public Class RelazioneTests
     ''' sono impostati direttamente.
     ''' </summary>
     Private Shared Sub Progetto()
-        AppProva.Principale()
-        modPan.Prog = New ClsProgPan With {.Descr = "Casa Rossi"}
-        Prog.Clima.Sigla = "MI" : Prog.Clima.IDcomune = 3
+        AppProva.NuovoProgetto()
+        Prog.Descr = "Casa Rossi"
         Prog.CondInt.IndClass = 3
         For Each d In {New With {.n = "Parete nord", .o = 5, .e = 4}, New With {.n = "Parete vano scala", .o = 1, .e = 1}, New With {.n = "Pavimento", .o = -1, .e = 2}}
             Dim par As New ClsParetePan(Prog.Clima) With {.descr = d.n}
@@ -49,7 +48,7 @@ Public Class RelazioneTests
         sel.parete = parete
         Dim scegli = Sub()
                          ' Activated non arriva senza window manager: lo si solleva qui.
-                         sel.GetType.GetMethod("FrmSelRel_Activated", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(sel, {sel, EventArgs.Empty})
+                         AppProva.Invoca(sel, "FrmSelRel_Activated", sel, EventArgs.Empty)
                          sel.ChkSelAll.Checked = False : sel.ChkSelAll.Checked = True
                          sel.btnRel.PerformClick()
                      End Sub
@@ -102,7 +101,7 @@ Public Class RelazioneTests
         Assert.Contains("Parete nord", rtf)
 
         ' Scorrimento delle pagine e zoom dell'anteprima (la finestra figlia di una principale non mostrata non riceve clic).
-        Dim premi = Sub(gestore As String) rep.GetType.GetMethod(gestore, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(rep, {rep, EventArgs.Empty})
+        Dim premi = Sub(gestore As String) AppProva.Invoca(rep, gestore, rep, EventArgs.Empty)
         premi("BtnLast_Click")
         Assert.Equal(rep.view.PageCount.ToString, rep.txtPag.Text)
         Assert.True(rep.view.PageCount > 10)

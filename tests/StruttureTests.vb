@@ -18,9 +18,7 @@ Public Class StruttureTests
     Private Function ApriElenco() As FrmPareti
         errDialogo = Nothing
         Dispose()
-        modPan.Prog = New ClsProgPan
-        modPan.Prog.Clima.Sigla = "MI"
-        modPan.Prog.Clima.IDcomune = 3
+        AppProva.NuovoProgetto()
         Global.Ebau.My.MyProject.Forms.FrmPareti = Nothing
         Global.Ebau.My.MyProject.Forms.FrmParete = Nothing
         Mostra(Global.Ebau.My.MyProject.Forms.FrmPareti)
@@ -41,11 +39,11 @@ Public Class StruttureTests
     Private Shared Sub Mostra(frm As Form)
         frm.Show()
         Application.DoEvents()
-        If Not frm.IsHandleCreated Then GetType(Form).GetMethod("OnLoad", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {EventArgs.Empty})
+        If Not frm.IsHandleCreated Then AppProva.Invoca(frm, "OnLoad", EventArgs.Empty)
     End Sub
 
     Private Shared Sub Clic(btn As Button)
-        GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(btn, {EventArgs.Empty})
+        AppProva.Invoca(btn, "OnClick", EventArgs.Empty)
         If errDialogo IsNot Nothing Then Throw New Exception("Nel dialogo", errDialogo)
     End Sub
 

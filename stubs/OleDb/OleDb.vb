@@ -243,12 +243,6 @@ Namespace OleDb
         Public Sub Clear()
             Valori.Clear()
         End Sub
-
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Valori.Count
-            End Get
-        End Property
     End Class
 
     Public Class OleDbDataReader

@@ -174,6 +174,32 @@ Public Class ModelloTests
     End Sub
 
     <Fact>
+    Public Sub GlaserConPianiCheAsciuganoNelMese()
+        ' Valori attesi da un calcolo mensile indipendente (UNI EN ISO 13788), con il mese diviso
+        ' quando un piano si asciuga. Due piani, Milano classe 4: a marzo l'interfaccia 1 si asciuga
+        ' il 17° giorno e l'interfaccia 8 continua sugli altri piani.
+        Dim par As ClsParetePan = Parete(Strato("INT", 0.02, 0.9, 1800, 1000, 35), Strato("ISO", 0.05, 0.04, 30, 1450, 1), Strato("MUR", 0.1, 0.5, 1200, 840, 20), Strato("ISO", 0.05, 0.04, 30, 1450, 1), Strato("INT", 0.0125, 0.25, 900, 1000, 8))
+        par.CondSup.IndClass = 4
+        Dim vap As New ClsGlaser(par)
+        vap.CalcCond()
+        Assert.Equal(0.08704, vap.interfacce(1).Ma(5), 5)
+        Assert.Equal(1.23974, vap.interfacce(8).Ma(5), 5)
+        Assert.Equal(0, vap.interfacce(1).Ma(6))
+        Assert.Equal(17, vap.interfacce(1).t1)
+        Assert.Equal(0.20338, vap.interfacce(8).Ma(6), 5)
+        Assert.Equal(4, vap.interfacce(8).t1)
+
+        ' Strato 2 bagnato: il suo 1 kg/m² cede a ottobre all'interfaccia 3 solo quanto contiene.
+        par = Parete(Strato("MUR", 0.25, 0.5, 1800, 840, 10), Strato("ISO", 0.1, 0.038, 50, 1030, 1), Strato("INT", 0.0125, 0.25, 900, 1000, 8))
+        par.indBagnato = 2
+        vap = New ClsGlaser(par)
+        vap.CalcTempoAsciug()
+        Assert.Equal(1, vap.NrMesi)
+        Assert.Equal(0.31471, vap.interfacce(3).Ma(1), 5)
+        Assert.Equal(0, vap.interfacce(3).Ma(9))
+    End Sub
+
+    <Fact>
     Public Sub TempoDiAsciugatura()
         Dim par As ClsParetePan = Parete(Strato("INT", 0.01, 0.9, 1800, 1000, 20), Strato("ISO", 0.1, 0.035, 20, 1450, 60), Strato("MUR", 0.25, 0.4, 800, 840, 10), Strato("INT", 0.015, 0.7, 1400, 1000, 10))
         par.indBagnato = 3

@@ -118,8 +118,8 @@ Public Class ClsGlaser
 
     ''' <summary>
     ''' Glaser construction as in ClsGlaserOra: from each interface the line goes to the following
-    ''' saturation point of lowest gradient, or to pressSup on the inner side, never past an
-    ''' interface already condensing (pCond = 1).
+    ''' saturation point of lowest gradient, never past an interface already condensing (pCond = 1);
+    ''' the inner side, at pressSup, is an end point only when no such interface lies before it.
     ''' </summary>
     Private Sub CalcPress(ByVal m As Integer, ByVal pressSup As Double)
         Dim n As Integer = interfacce.Count - 1
@@ -128,7 +128,7 @@ Public Class ClsGlaser
         i = 0
         Do While i < n
             With interfacce(i)
-                pAux = (pressSup - .Press(m)) / (interfacce(n).Sd - .Sd)
+                pAux = Double.MaxValue
                 iSuccP = n
                 j = i
                 Do
@@ -139,7 +139,7 @@ Public Class ClsGlaser
                         iSuccP = j
                     End If
                 Loop Until interfacce(j).pCond = 1 Or j = n
-                If iSuccP > j Then iSuccP = j
+                If j = n AndAlso (pressSup - .Press(m)) / (interfacce(n).Sd - .Sd) <= pAux Then iSuccP = n
                 If iSuccP = n Then
                     pressLim = pressSup
                 Else
@@ -156,26 +156,9 @@ Public Class ClsGlaser
     End Sub
 
     ''' <summary>
-    ''' Computes calendar month m as position k of the sequence: temperatures, pressures,
-    ''' condensation planes, then Gc(k) and Ma(k) from Ma(k - 1). pCond carries over between calls,
-    ''' so months must be computed in order.
+    ''' Pressures of month m on the planes that hold water, and the month's new condensation planes.
     ''' </summary>
-    Private Sub CalcMese(ByVal m As Integer, ByVal k As Integer)
-        Dim te, pe, ti, pressSup As Double
-        With Parete.CondSup
-            te = .Te(m) : pe = .Pe(m) : ti = .Ti(m) : pressSup = .Pi(m)
-        End With
-        For i = 0 To interfacce.Count - 1
-            With interfacce(i)
-                If i = 0 Then
-                    .Temp(m) = te + .Res * (ti - te) * Parete.U
-                Else
-                    .Temp(m) = interfacce(i - 1).Temp(m) + .Res * (ti - te) * Parete.U
-                End If
-                .PressS(m) = PressSat(.Temp(m), 0)
-            End With
-        Next
-        interfacce(0).Press(m) = pe
+    Private Sub CalcPiani(ByVal m As Integer, ByVal pressSup As Double)
         If interfacce.Any(Function(x) x.bMuVar = 1) Then
             ' SdVar falls as humidity rises, so the passes converge from the dry value.
             Dim sdTot As Double
@@ -199,34 +182,88 @@ Public Class ClsGlaser
                 End If
             End With
         Next
-        ' The surfaces are excluded. The rate at a plane is the gradient to the next plane (or inner
-        ' side) minus the gradient from the previous one (or outer side), times the month's seconds.
-        Dim iPrec, iSucc As Integer
+    End Sub
+
+    ''' <summary>
+    ''' Computes calendar month m as position k of the sequence: temperatures, pressures,
+    ''' condensation planes, then Gc(k) and Ma(k) from Ma(k - 1). pCond carries over between calls,
+    ''' so months must be computed in order. When a plane runs dry within the month, the month is
+    ''' split there: the plane is released and the rest of the month is computed on the planes left.
+    ''' Press(m) keeps the construction at the start of the month.
+    ''' </summary>
+    Private Sub CalcMese(ByVal m As Integer, ByVal k As Integer)
+        Dim te, pe, ti, pressSup As Double
+        With Parete.CondSup
+            te = .Te(m) : pe = .Pe(m) : ti = .Ti(m) : pressSup = .Pi(m)
+        End With
+        For i = 0 To interfacce.Count - 1
+            With interfacce(i)
+                If i = 0 Then
+                    .Temp(m) = te + .Res * (ti - te) * Parete.U
+                Else
+                    .Temp(m) = interfacce(i - 1).Temp(m) + .Res * (ti - te) * Parete.U
+                End If
+                .PressS(m) = PressSat(.Temp(m), 0)
+                .Gc(k) = 0 : .Ma(k) = .Ma(k - 1)
+            End With
+        Next
+        interfacce(0).Press(m) = pe
         Dim giorni As Integer = GiorniMese(m)
+        Dim resto As Double = 1
+        Dim flusso(interfacce.Count - 1) As Double
+        Dim pressIniz() As Double = Nothing
+        Dim iAsciutto As Integer
+        Do
+            CalcPiani(m, pressSup)
+            If pressIniz Is Nothing Then pressIniz = interfacce.Select(Function(x) x.Press(m)).ToArray
+            ' The surfaces are excluded. The rate at a plane is the gradient to the next plane (or
+            ' inner side) minus the gradient from the previous one, all on the same set of planes,
+            ' times the month's seconds. The step, a part of the month, lasts until the first plane
+            ' that loses water runs dry, or to the month's end.
+            Dim iPrec, iSucc As Integer
+            Dim dt As Double = resto
+            iAsciutto = 0
+            For i = 1 To interfacce.Count - 2
+                With interfacce(i)
+                    flusso(i) = 0
+                    If .pCond = 1 Then
+                        iPrec = i - 1
+                        Do While iPrec > 0 AndAlso interfacce(iPrec).pCond = 0
+                            iPrec -= 1
+                        Loop
+                        iSucc = i + 1
+                        Do While iSucc < interfacce.Count - 1 AndAlso interfacce(iSucc).pCond = 0
+                            iSucc += 1
+                        Loop
+                        flusso(i) = deltaAria * ((interfacce(iSucc).Press(m) - .Press(m)) / (interfacce(iSucc).Sd - .Sd) -
+                            (.Press(m) - interfacce(iPrec).Press(m)) / (.Sd - interfacce(iPrec).Sd)) * giorni * 86400.0#
+                        If flusso(i) < 0 AndAlso .Ma(k) > 0 AndAlso .Ma(k) / -flusso(i) <= dt Then dt = .Ma(k) / -flusso(i) : iAsciutto = i
+                    End If
+                End With
+            Next
+            For i = 1 To interfacce.Count - 2
+                With interfacce(i)
+                    If i = iAsciutto Then
+                        ' Gc keeps the plane's rate to the month's end; t1 holds the days it took.
+                        .Gc(k) += flusso(i) * resto
+                        .t1 = CByte(Math.Ceiling(giorni * (1 - resto) + giorni * .Ma(k) / -flusso(i)))
+                        .Ma(k) = 0 : .pCond = 0
+                    ElseIf .pCond = 1 Then
+                        .Gc(k) += flusso(i) * dt
+                        .Ma(k) = .Ma(k - 1) + .Gc(k)
+                    End If
+                End With
+            Next
+            resto -= dt
+        Loop While iAsciutto > 0
+        ' A plane with no water left at the end of the month is released.
         For i = 1 To interfacce.Count - 2
             With interfacce(i)
-                If .pCond = 1 Then
-                    iPrec = i - 1
-                    Do While iPrec > 0 AndAlso interfacce(iPrec).pCond = 0
-                        iPrec -= 1
-                    Loop
-                    iSucc = i + 1
-                    Do While iSucc < interfacce.Count - 1 AndAlso interfacce(iSucc).pCond = 0
-                        iSucc += 1
-                    Loop
-                    .Gc(k) = deltaAria * ((interfacce(iSucc).Press(m) - .Press(m)) / (interfacce(iSucc).Sd - .Sd) -
-                        (.Press(m) - interfacce(iPrec).Press(m)) / (.Sd - interfacce(iPrec).Sd)) * giorni * 86400.0#
-                    .Ma(k) = .Ma(k - 1) + .Gc(k)
-                    ' A plane that dries out is released; t1 holds the days it took in this month.
-                    If .Ma(k) <= 0 Then
-                        If .Ma(k - 1) > 0 Then .t1 = CByte(Math.Ceiling(giorni * .Ma(k - 1) / -.Gc(k)))
-                        .Ma(k) = 0 : .pCond = 0
-                    End If
-                Else
-                    .Gc(k) = 0
-                    .Ma(k) = 0
-                End If
+                If .Ma(k) <= 0 Then .Ma(k) = 0 : .pCond = 0
             End With
+        Next
+        For i = 0 To interfacce.Count - 1
+            interfacce(i).Press(m) = pressIniz(i)
         Next
     End Sub
 

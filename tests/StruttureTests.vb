@@ -183,4 +183,26 @@ Public Class StruttureTests
         Assert.Equal(rsi, par.Rsi)
     End Sub
 
+    <Fact>
+    Public Sub LeStruttureNuoveEImportateHannoLeCondizioniInterneDelProgetto()
+        Dim elenco As FrmPareti = ApriElenco()
+        With modPan.Prog.CondInt
+            .TipoCalcSup = 1 : .Tint = 21 : .PhiI = 55
+        End With
+        Clic(elenco.btnNuovo)
+        AllApertura(Of FrmApriPar)(Sub(d)
+                                       d.rbtDBtr.Checked = True
+                                       d.txtFiltro.Text = "cappotto"
+                                       d.ChkSel.Checked = True
+                                       d.btnApri.PerformClick()
+                                   End Sub)
+        Clic(elenco.btnApri)
+
+        Assert.Equal(2, modPan.Prog.Pareti.Count)
+        Assert.All(modPan.Prog.Pareti, Sub(p)
+                                           Assert.Equal((21.0, 55.0), (p.CondSup.Tint, p.CondSup.PhiI))
+                                           Assert.Equal(modPan.Prog.CondInt(1), p.CondSup(1))
+                                       End Sub)
+    End Sub
+
 End Class

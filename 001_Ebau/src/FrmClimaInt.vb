@@ -117,9 +117,10 @@ Public Class FrmClimaInt
 
     ''' <summary>
     ''' Walls whose CondSup has bDefault = 1 take the project's indoor data; their own sides
-    ''' (BsupE, BsupI, Orient, Btr, ground) stay.
+    ''' (BsupE, BsupI, Orient, Btr, ground) stay. Also called by FrmPareti.Aggiungi for each wall
+    ''' that enters the project.
     ''' </summary>
-    Private Sub AggiornaPareti()
+    Friend Shared Sub AggiornaPareti()
         For Each par As ClsParetePan In Prog.Pareti
             If par.CondSup.bDefault = 1 Then
                 With par.CondSup

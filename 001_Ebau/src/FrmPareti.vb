@@ -15,11 +15,12 @@ Public Class FrmPareti
     End Sub
 
     ''' <summary>
-    ''' Called by FrmApriPar for each wall opened from an archive: the wall joins the project and its
-    ''' node is appended to the tree at its position.
+    ''' Called by FrmApriPar for each wall opened from an archive: the wall joins the project, takes
+    ''' the project's indoor data if it follows them, and its node is appended to the tree at its position.
     ''' </summary>
     Public Sub Aggiungi(par As ClsParetePan)
         Prog.Pareti.Add(par)
+        FrmClimaInt.AggiornaPareti()
         FrmMainPan.AggiornaNodo(par, Prog.Pareti.Count)
         Carica()
     End Sub

@@ -205,4 +205,32 @@ Public Class StruttureTests
                                        End Sub)
     End Sub
 
+    <Fact>
+    Public Sub LaLambdaDiProgettoAccettataVaAlloStratoEAllaTrasmittanza()
+        Clic(ApriElenco().btnNuovo)
+        Dim frm As FrmParete = Struttura(0)
+        AggiungiStrato(frm, "MUR", 4, "0.25")
+        AggiungiStrato(frm, "ISO", 8, "0.1")
+        Dim par As ClsParetePan = modPan.Prog.Pareti(0)
+        ' "Modifica" sullo strato 2, lana minerale in pannelli: λD 0,035 a 20 °C.
+        AllApertura(Of FrmCarDina)(Sub(d)
+                                       AllApertura(Of FrmCarDinaMat)(Sub(m)
+                                                                         m.cboMat.SelectedIndex = 1
+                                                                         m.txtLambdaD.Text = "0.035"
+                                                                         m.txtTprog.Text = "20"
+                                                                         m.btnIns.PerformClick()
+                                                                     End Sub)
+                                       AppProva.Invoca(d, "OnActivated", EventArgs.Empty)
+                                       AppProva.Invoca(d, "GrdStrati_CellClick", d.GrdStrati, New DataGridViewCellEventArgs(10, 1))
+                                       d.BtnOK.PerformClick()
+                                   End Sub)
+        Clic(frm.btnCarDina)
+
+        Dim lambdaP As Double = par.materiali(1).CarDina.LambdaP
+        Assert.Equal(0.0366, lambdaP, 4)
+        Assert.Equal(lambdaP, par.materiali(1).Lambda)
+        Assert.Equal(1 / (par.Rsi + 0.25 / 0.25 + 0.1 / lambdaP + par.Rse), par.U, 9)
+        Assert.Equal(par.U.ToString("0.000"), frm.lblU.Text)
+    End Sub
+
 End Class

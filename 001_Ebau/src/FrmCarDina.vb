@@ -76,10 +76,11 @@ Public Class FrmCarDina
             .btnIns.Width = 80
             .CarDina = parete.materiali(e.RowIndex).CarDina.Clone
             .ShowDialog()
-            ' Only a nonzero Fw after the dialog is written back and redrawn; otherwise the
-            ' material keeps its previous data.
+            ' Only a nonzero Fw after the dialog is written back and redrawn, the layer taking the
+            ' design lambda when a declared one was given; otherwise the material keeps its previous data.
             If .CarDina.Fw <> 0 Then
                 parete.materiali(e.RowIndex).CarDina = .CarDina.Clone
+                If .CarDina.LambdaD > 0 Then parete.materiali(e.RowIndex).Lambda = .CarDina.LambdaP
                 ScriviRiga(e.RowIndex + 1)
             End If
         End With

@@ -167,6 +167,8 @@ Public Class FrmParete
     Private Sub BtnCarDina_Click(sender As Object, e As EventArgs) Handles btnCarDina.Click
         FrmCarDina.parete = parete
         FrmCarDina.ShowDialog()
+        ' The layers may have taken their design lambda.
+        Ricalcola()
     End Sub
 
     Private Function Archivio() As OleDb.OleDbConnection

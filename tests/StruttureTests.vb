@@ -233,4 +233,27 @@ Public Class StruttureTests
         Assert.Equal(par.U.ToString("0.000"), frm.lblU.Text)
     End Sub
 
+    <Fact>
+    Public Sub PavimentoControterraSalvatoConIValoriAttualiDellaStruttura()
+        Clic(ApriElenco().btnNuovo)
+        Dim frm As FrmParete = Struttura(0)
+        frm.cboOrient.SelectedIndex = 9 ' Pavimento - flusso discendente
+        frm.cboBsupE.SelectedIndex = 2 ' Terreno
+        Dim par As ClsParetePan = modPan.Prog.Pareti(0)
+        ' Gli strati entrano con spessore 0: quello che non l'ha ancora non rende NaN i valori UNI EN ISO 13786.
+        AggiungiStrato(frm, "CLS", 5, "0.2")
+        AggiungiStrato(frm, "ISO", 7, "0")
+        Assert.InRange(par.ChiInt, 1, 100)
+        frm.grdMat(2, 1).Value = "0.08"
+
+        Dim file As String = Db.NuovoFile()
+        IO.File.Copy(ZenvozoIO.percorsoAppl & "/PROG/progPan.mdb", file, True)
+        Dim cn As OleDbConnection = Db.Apri(file)
+        modPan.Prog.Salva(cn)
+        Dim chi As Double = CDbl(New OleDbCommand("SELECT chi FROM terraElem WHERE tipoPar=0", cn).ExecuteScalar())
+        cn.Close()
+        Assert.InRange(par.ChiInt, 1, 100)
+        Assert.Equal(par.ChiInt, chi, 9)
+    End Sub
+
 End Class

@@ -122,18 +122,19 @@ Public Class ClsCarDinaMat
         Catch ex As Exception
             Exit Sub
         End Try
-        ' Tipo per primo: carica i dati del gruppo, poi sostituiti da quelli salvati.
+        ' Tipo per primo: carica i dati del gruppo, poi sostituiti da quelli salvati. Una riga senza
+        ' gruppo (tipo 0) non ha dati di progetto: Tprog e UrProg restano 10 °C e 50 %.
         If DR.Read Then
             Try
                 Tipo = DR("tipo")
                 LambdaD = DR("lambdaD")
-                Tprog = DR("Tprog")
+                If mTipo > 0 Then Tprog = DR("Tprog")
                 Ft = DR("fT")
                 W100 = DR("W100")
                 UrRif = DR("URrif")
                 Wrif = DR("Wrif")
                 Fw = DR("fw")
-                UrProg = DR("URprog")
+                If mTipo > 0 Then UrProg = DR("URprog")
             Catch ex As Exception
             End Try
         End If

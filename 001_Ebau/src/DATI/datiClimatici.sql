@@ -143,7 +143,7 @@ INSERT INTO fshwith VALUES
     (11, 0.81, 0.77, 0.39, 0.00, 0.00, 0.00, 0.39, 0.77),
     (12, 0.86, 0.77, 0.38, 0.00, 0.00, 0.00, 0.38, 0.77);
 
--- Anno orario (ore 1..8760) di MI, ricavato dalle medie mensili 1994: temperatura con
+-- Anno orario (ore 1..8760) di ogni provincia, ricavato dalle medie mensili 1994: temperatura con
 -- oscillazione giornaliera cosinusoidale (massimo alle 15, ampiezza metà dell'escursione estiva
 -- in proporzione all'irradiazione del mese), pressione del vapore del mese limitata alla
 -- saturazione (UNI EN ISO 13788), irradianza globale e diffusa distribuite nel giorno con il
@@ -160,8 +160,7 @@ WITH RECURSIVE h(ora) AS (SELECT 1 UNION ALL SELECT ora + 1 FROM h WHERE ora < 8
     s AS (SELECT gm.*, p.sigla, p.escEst, p.vVento, d.te AS tem, d.pv AS pvm, d.hh, d.hdh,
         (SELECT max(hh) FROM datiMensili WHERE sigla = p.sigla AND norma = 1994) AS hmax,
         acos(-tan(radians(p.latGr + p.latMin / 60.0)) * tan(decl)) AS oms
-        FROM gm, prov p JOIN datiMensili d ON d.sigla = p.sigla AND d.norma = 1994 AND d.mese = gm.mese
-        WHERE p.sigla = 'MI'),
+        FROM gm, prov p JOIN datiMensili d ON d.sigla = p.sigla AND d.norma = 1994 AND d.mese = gm.mese),
     r AS (SELECT s.*, tem + escEst / 2 * hh / hmax * cos(2 * pi() * (t - 15) / 24) AS ta,
         CASE WHEN cos(om) > cos(oms) THEN pi() / 24 * (cos(om) - cos(oms)) / (sin(oms) - oms * cos(oms))
         ELSE 0 END AS rd FROM s)

@@ -130,6 +130,23 @@ Public Class ArchivioTests
         Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 8, 3}, New Double() {26, 1, 1}}, dopo)
     End Sub
 
+    <Fact>
+    Public Sub PassaggioAllArchivioUtenteConRigaAltaDelPredefinitoScelta()
+        Dim arch As frmArchMat = ArchivioConMateriale("ISO", "Sughero" & sfx, "0.04")
+        arch.btnSalva.PerformClick()
+        arch.rbtArchDB.Checked = True
+        ' L'ultima riga del catalogo, oltre quelle dell'archivio utente.
+        arch.grdMat.CurrentCell = arch.grdMat(0, arch.grdMat.RowCount - 1)
+        arch.rbtArchUte.Checked = True
+        Assert.Equal("", arch.txtDescr.Text)
+        Assert.False(arch.btnElim.Enabled)
+        Dim riga As DataGridViewRow = arch.grdMat.Rows.Cast(Of DataGridViewRow).Single(Function(r) CStr(r.Cells(1).Value) = "Sughero" & sfx)
+        arch.grdMat.CurrentCell = riga.Cells(0)
+        Assert.Equal("Sughero" & sfx, arch.txtDescr.Text)
+        Assert.True(arch.btnElim.Enabled)
+        arch.Close()
+    End Sub
+
     Private Shared Function Punti(grd As DataGridView) As Double()()
         Return grd.Rows.Cast(Of DataGridViewRow).Where(Function(r) Not r.IsNewRow).
             Select(Function(r) r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CDbl(c.Value)).ToArray).ToArray

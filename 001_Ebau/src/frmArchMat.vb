@@ -50,6 +50,8 @@ Public Class frmArchMat
     ''' row header, and leaves a new material in the boxes.
     ''' </summary>
     Private Sub AggiornaElenco()
+        ' Before elenco changes: clearing the grid raises SelectionChanged for the old row.
+        grdMat.Rows.Clear()
         Dim cmd As New OleDbCommand("SELECT * FROM materiali" & If(sFiltro = "", "", " WHERE descr LIKE ?") & " ORDER BY cat, descr", Archivio)
         If sFiltro <> "" Then cmd.Parameters.AddWithValue("@descr", "%" & sFiltro & "%")
         Dim dr As OleDbDataReader = cmd.ExecuteReader
@@ -60,7 +62,6 @@ Public Class frmArchMat
             elenco.Add(m)
         End While
         dr.Close()
-        grdMat.Rows.Clear()
         For Each m As ClsMateriale In elenco
             grdMat.Rows.Add(m.cat, m.descr, m.Spess, m.Rho, m.Lambda.ToString("0.000"), m.C.ToString("0.#"), m.Mu)
             grdMat.Rows(grdMat.RowCount - 1).HeaderCell.Value = m.ID.ToString
@@ -174,6 +175,7 @@ Public Class frmArchMat
 
     Private Sub BtnCp_Click(sender As Object, e As EventArgs) Handles btnCp.Click
         Dim frm As New FrmCp With {.bUte = True, .selMat = mat.ID}
+        frm.lblDescr.Text = mat.descr
         frm.ShowDialog(Me)
     End Sub
 End Class

@@ -265,13 +265,14 @@ Public Class FrmApriPar
         modGraf.DisegnaChkSelInGrd(ChkSel, CType(sender, DataGridView), modGraf.ColRosso)
     End Sub
 
-    Private Sub GrdPar_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdPar.CurrentCellDirtyStateChanged
+    ' Mono's check-box cell never makes the cell dirty (no CurrentCellDirtyStateChanged): there the tick comes through CellContentClick.
+    Private Sub GrdPar_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles grdPar.CurrentCellDirtyStateChanged, grdPar.CellContentClick
 
         'Gestisce gli elementi da cancellare selezionando i check
         With grdPar
             If .CurrentCell.RowIndex >= 0 Then
                 If .CurrentCell.ColumnIndex >= 4 Then
-                    If .IsCurrentCellDirty Then
+                    If .IsCurrentCellDirty OrElse TypeOf e Is DataGridViewCellEventArgs Then
                         If .CurrentCell.ColumnIndex = 4 Then
                             ' Commits the tick at once. Without this, Cells(4).Value keeps its old
                             ' value until the cell loses focus, and the Any checks below would lag

@@ -2,8 +2,8 @@ Imports it.zenvozo.base
 
 Public Class FrmAsciug
     ''' <summary>
-    ''' Stays True only until Load runs. Load fires before the first Activated, so the selection set
-    ''' in Activated does reach the change handler.
+    ''' Stays True only until Load or Activated runs: under Mono an MDI child's first Activated comes
+    ''' before Load, and the selection set in Activated must reach the change handler.
     ''' </summary>
     Private bLoading As Boolean = True
     Private VAP As ClsGlaser
@@ -24,6 +24,7 @@ Public Class FrmAsciug
                 .Add(i & " - " & CType(VAP.Parete, ClsPareteBase).materiali.Item(i - 1).descr)
             Next i
         End With
+        bLoading = False
         ' indBagnato is 1-based, like the numbering in the list. A value of 0 gives index -1,
         ' which the change handler ignores.
         cboStrati.SelectedIndex = VAP.Parete.indBagnato - 1

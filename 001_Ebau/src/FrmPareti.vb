@@ -15,8 +15,8 @@ Public Class FrmPareti
     End Sub
 
     ''' <summary>
-    ''' Called by FrmApriPar for each wall opened from an archive: the wall joins the project, takes
-    ''' the project's indoor data if it follows them, and its node is appended to the tree at its position.
+    ''' Called for a new wall and by FrmApriPar for each wall opened from an archive: the wall joins the
+    ''' project, takes the project's indoor data if it follows them, and its node is appended to the tree.
     ''' </summary>
     Public Sub Aggiungi(par As ClsParetePan)
         Prog.Pareti.Add(par)

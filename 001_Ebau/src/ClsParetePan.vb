@@ -248,6 +248,13 @@ Public Class ClsParetePan
 
     End Sub
     ''' <summary>
+    ''' The ground element (BsupE 2, 3) takes the ChiInt just computed, as it takes U in CalcU.
+    ''' </summary>
+    Overrides Sub CalcF()
+        MyBase.CalcF()
+        If Not CondSup Is Nothing AndAlso (CondSup.BsupE = 2 Or CondSup.BsupE = 3) Then AggControterra()
+    End Sub
+    ''' <summary>
     ''' For type 2, Orient &gt; 0 feeds .Muri(0) and any other orientation feeds .Pavimento. For
     ''' type 3 it feeds .PavSosp.
     ''' </summary>

@@ -92,8 +92,6 @@ Public Class FrmParete
         If parete.materiali.Any Then
             parete.CalcU()
             parete.CalcF()
-            ' Again, so the ground element that CalcU fills (BsupE 2, 3) gets this ChiInt too.
-            parete.CalcU()
         End If
         FrmMainPan.AggiornaNodo(parete, Prog.Pareti.IndexOf(parete) + 1)
         Aggiorna()

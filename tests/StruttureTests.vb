@@ -124,6 +124,7 @@ Public Class StruttureTests
         Assert.Equal("Muratura in laterizio alveolato da 25 cm con isolamento a cappotto in EPS da 10 cm", par.descr)
         Assert.Equal(4, par.materiali.Count)
         Assert.Equal(0.251, par.U, 3)
+        Assert.Equal(202.0, par.MassaSupInt, 1)
         Dim nodo As TreeNode = Assert.Single(NodiStrutture())
         Assert.Equal(par.descr, nodo.Text)
         Assert.Equal(1, CInt(nodo.Tag))

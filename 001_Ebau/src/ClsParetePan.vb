@@ -39,6 +39,7 @@ Public Class ClsParetePan
         If materiali.Count > 0 Then CalcMassaSup()
         p.Spess = mSpess
         p.MassaSup = mMassaSup
+        p.mMassaSupInt = mMassaSupInt
         If materiali.Count > 0 Then CalcU()
         p.Rse = mRse
         p.Rsi = mRsi
@@ -47,6 +48,7 @@ Public Class ClsParetePan
         p.SupEst = SupEst.Clone
         p.bCond = bCond
         p.mBmuffaSup = mBmuffaSup
+        p.mBint = mBint
         ' This replaces the CondSup built by the constructor and written by the Rse and U setters
         ' above.
         p.CondSup = CondSup.Clone

@@ -86,8 +86,10 @@ Public Class FrmPareti
     End Sub
 
     Private Sub BtnApri_Click(sender As Object, e As EventArgs) Handles btnApri.Click
-        ' FrmApriPar hands each wall it opens to Aggiungi.
-        FrmApriPar.ShowDialog()
+        ' A new FrmApriPar each time, so it lists the archive afresh with no ticks left from the
+        ' last import; it hands each wall it opens to Aggiungi.
+        Dim frm As New FrmApriPar
+        frm.ShowDialog()
     End Sub
 
     Private Sub BtnElim_Click(sender As Object, e As EventArgs) Handles btnElim.Click

@@ -56,8 +56,10 @@ Public Class ArchivioTests
         Dim btnIns As String = ""
         AllApertura(Of FrmCarDinaMat)(Sub(d)
                                           btnIns = d.btnIns.Text
+                                          ' Senza gruppo (tipo 0): fT scritto a mano, letto al rilascio del tasto.
                                           d.txtLambdaD.Text = "0.036"
-                                          d.cboMat.SelectedIndex = 0
+                                          d.txtFt.Text = "0.0056"
+                                          AppProva.Invoca(d, "TxtFt_KeyUp", d.txtFt, New KeyEventArgs(Keys.D6))
                                           d.txtTprog.Text = "20"
                                           d.btnIns.PerformClick()
                                       End Sub)
@@ -81,9 +83,9 @@ Public Class ArchivioTests
 
         Dim m As ClsMateriale = Assert.Single(par.materiali)
         Assert.Equal(0.036, m.CarDina.LambdaD, 9)
-        Assert.Equal(1, m.CarDina.Tipo)
+        Assert.Equal(0, m.CarDina.Tipo)
         Assert.Equal(20.0, m.CarDina.Tprog, 9)
-        ' lambda di progetto a 20 °C del gruppo 1 (fT 0,0056 1/K).
+        ' lambda di progetto a 20 °C con fT 0,0056 1/K.
         Assert.Equal(0.036 * Math.Exp(0.0056 * 10), m.Lambda, 4)
         Assert.Equal(160.0, m.Rho, 9)
         Assert.Equal(2100.0, m.C, 6)

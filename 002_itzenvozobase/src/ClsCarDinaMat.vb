@@ -123,18 +123,18 @@ Public Class ClsCarDinaMat
             Exit Sub
         End Try
         ' Tipo per primo: carica i dati del gruppo, poi sostituiti da quelli salvati. Una riga senza
-        ' gruppo (tipo 0) non ha dati di progetto: Tprog e UrProg restano 10 °C e 50 %.
+        ' dati di progetto (né gruppo né LambdaD) lascia Tprog e UrProg a 10 °C e 50 %.
         If DR.Read Then
             Try
                 Tipo = DR("tipo")
                 LambdaD = DR("lambdaD")
-                If mTipo > 0 Then Tprog = DR("Tprog")
+                If mTipo > 0 Or LambdaD > 0 Then Tprog = DR("Tprog")
                 Ft = DR("fT")
                 W100 = DR("W100")
                 UrRif = DR("URrif")
                 Wrif = DR("Wrif")
                 Fw = DR("fw")
-                If mTipo > 0 Then UrProg = DR("URprog")
+                If mTipo > 0 Or LambdaD > 0 Then UrProg = DR("URprog")
             Catch ex As Exception
             End Try
         End If

@@ -81,6 +81,8 @@ Public Class frmArchMat
 
     Private Sub Mostra(m As ClsMateriale)
         mat = m
+        ' The selection follows the category as well, so that the box and its list agree.
+        cboCatMat.SelectedIndex = cboCatMat.Items.IndexOf(m.cat)
         cboCatMat.Text = m.cat
         txtDescr.Text = m.descr
         txtAzienda.Text = m.azienda

@@ -34,6 +34,7 @@ Public Class AppTests
         par.materiali.Add(Materiale("MUR", 4, 0.3))
         par.materiali.Add(Materiale("ISO", 6, 0.1))
         par.CalcU()
+        par.CondEsterne.BclimaAnno = 1
         prog.Pareti.Add(par)
 
         Dim file As String = Db.NuovoFile()
@@ -55,6 +56,8 @@ Public Class AppTests
         Assert.Equal(5, p.Orient)
         Assert.Equal({0.015, 0.3, 0.1}, p.materiali.Select(Function(m) m.Spess).ToArray)
         Assert.Equal(par.U, p.U, 6)
+        ' Il clima orario annuale riaperto ha i passi di un anno, come li legge FrmTempest.
+        Assert.Equal(8760, p.CondEsterne.NrStep)
     End Sub
 
 End Class

@@ -191,8 +191,12 @@ Public Class ClsCondEsterne
             mTseMis(i) = dr("TseMis")
         Loop
         dr.Close()
-        ' For the other climates, NrStep is not changed here.
-        If mBclimaUte = 1 Then mNrStep = mNrStepUte
+        ' For climates other than user and yearly, NrStep is not changed here.
+        If mBclimaUte = 1 Then
+            mNrStep = mNrStepUte
+        ElseIf mBclimaAnno = 1 Then
+            mNrStep = 8760
+        End If
     End Sub
     ''' <summary>
     ''' This follows the same steps as the OleDb overload.
@@ -253,7 +257,11 @@ Public Class ClsCondEsterne
             mTseMis(i) = dr("TseMis")
         Loop
         dr.Close()
-        If mBclimaUte = 1 Then mNrStep = mNrStepUte
+        If mBclimaUte = 1 Then
+            mNrStep = mNrStepUte
+        ElseIf mBclimaAnno = 1 Then
+            mNrStep = 8760
+        End If
     End Sub
     Public Sub Salva(ByRef cnn As SQLiteConnection, ByVal IDpar As Integer)
         Dim cmd As New SQLiteCommand("DELETE FROM condEsterne WHERE IDpar=" & IDpar, cnn)

@@ -37,6 +37,7 @@ Public Class ClsGlaserOra
                 InitG(imp, objGraph, indMese, indGiorno, dimX, dimY, 0)
                 If indInterf = 0 Or indInterf = interfacce.Count + 1 Then
                     objGraph.Flush()
+                    objGraph.Dispose()
                     Return imgInterf
                 End If
                 Dim precX, precY As Single
@@ -56,6 +57,7 @@ Public Class ClsGlaserOra
             End With
         End If
         objGraph.Flush()
+        objGraph.Dispose()
         Return imgInterf
     End Function
 
@@ -67,7 +69,7 @@ Public Class ClsGlaserOra
         Dim TeMax As Double = condEst.TeMax + 0.04 * RadMax
         Dim TeMin As Double = condEst.TeMin
         ' A flat or inverted range gives no usable scale, so an empty bitmap is returned.
-        If TeMax - TeMin <= 0 Then Return imgInterf
+        If TeMax - TeMin <= 0 Then objGraph.Dispose() : Return imgInterf
 
         Dim imp As New ClsImpGraf
         With imp
@@ -85,7 +87,7 @@ Public Class ClsGlaserOra
             precRad = CSng(.bordoY + (RadMax - condEst.radOra(.iIni)) * .scala(5))
             For i = .iIni + 1 To .iFin
                 nextX = precX + .dx
-                clima.Brisc(i)
+                clima.Brisc((i - 1) \ 24 + 1)
                 Temp = condEst.teOra(i) + condEst.bRad * Parete.SupEst.Alpha * condEst.radOra(i) * Parete.Rse
                 nextY = CSng(.bordoY + (TeMax - Temp) * .scala(1))
                 nextRad = CSng(.bordoY + (RadMax - condEst.radOra(i)) * .scala(5))
@@ -97,6 +99,7 @@ Public Class ClsGlaserOra
             Next
         End With
         objGraph.Flush()
+        objGraph.Dispose()
         Return imgInterf
     End Function
     Public Function DisegnaTempUr(ByVal indInterf As Integer, ByVal indMese As Integer, ByVal indGiorno As Integer, ByVal dimX As Integer, ByVal dimY As Integer) As Bitmap
@@ -107,7 +110,7 @@ Public Class ClsGlaserOra
         ' The top of the temperature axis is never below 27.
         If TeMax < 27 Then TeMax = 27
         Dim TeMin As Double = condEst.TeMin
-        If TeMax - TeMin <= 0 Then Return imgInterf
+        If TeMax - TeMin <= 0 Then objGraph.Dispose() : Return imgInterf
 
         Dim imp As New ClsImpGraf
         With imp
@@ -141,7 +144,7 @@ Public Class ClsGlaserOra
             End Select
             For i = .iIni + 1 To .iFin
                 nextX = precX + .dx
-                brism = clima.Brisc(i)
+                brism = clima.Brisc((i - 1) \ 24 + 1)
                 Select Case indInterf
                     Case 0
                         nextY = CSng(.bordoY + (TeMax - condEst.teOra(i)) * .scala(1))
@@ -170,6 +173,7 @@ Public Class ClsGlaserOra
             Next
         End With
         objGraph.Flush()
+        objGraph.Dispose()
         Return imgInterf
     End Function
 
@@ -250,7 +254,7 @@ Public Class ClsGlaserOra
         ' Rse.
         teInt = teInt + condEst.bRad * Parete.SupEst.Alpha * condEst.radOra(Index) * Parete.Rse
         pressInt = condEst.pressOra(Index)
-        pressSup = condInt.Press(teInt, pressInt, bRisc)
+        pressSup = condInt.Press(condEst.teOra(Index), pressInt, bRisc)
         With interfacce(0)
             .Temp(Index) = teInt + Me.interfacce(0).Res * (teSup - teInt) * Parete.U
             .Press(Index) = condEst.pressOra(Index)

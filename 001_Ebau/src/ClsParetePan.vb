@@ -297,6 +297,7 @@ Public Class ClsParetePan
         Try : mBmuffaSup = rs("bMuffaSup") : Catch ex As Exception : End Try
         Try : bCond = rs("bCondInt") : Catch ex As Exception : End Try
         Try : Nota = rs("nota").ToString : Catch ex As Exception : End Try
+        rs.Close()
 
         CondSup.Apri(cnn, ID)
         ' This runs after CondSup.Apri, so this element's mOrient overrides whatever orientation
@@ -324,6 +325,7 @@ Public Class ClsParetePan
         Try : Nota = rs("nota").ToString : Catch ex As Exception : End Try
         Try : bSupE = rs("bSupE") : Catch ex As Exception : End Try
         Try : bSupI = rs("bSupI") : Catch ex As Exception : End Try
+        rs.Close()
 
         CondSup.Apri(cnn, ID)
         ' When CondSup.Apri leaves BsupE at 10, the bSupE and bSupI columns of the element row are
@@ -356,6 +358,21 @@ Public Class ClsParetePan
                     MessageBox.Show(ex1.Message)
                 End Try
             End Try
+            Try
+                .Parameters.Clear()
+                .Parameters.AddWithValue("@nota", If(Nota, ""))
+                .CommandText = "UPDATE " & tabella & " SET nota=@nota WHERE " & IDtab & "=" & ID : .ExecuteNonQuery()
+            Catch ex As Exception
+                Try
+                    .Parameters.Clear()
+                    .CommandText = "ALTER TABLE " & tabella & " ADD nota VARCHAR(255)" : .ExecuteNonQuery()
+                    .Parameters.AddWithValue("@nota", If(Nota, ""))
+                    .CommandText = "UPDATE " & tabella & " SET nota=@nota WHERE " & IDtab & "=" & ID : .ExecuteNonQuery()
+                Catch ex1 As Exception
+                    MessageBox.Show(ex1.Message)
+                End Try
+            End Try
+            .Parameters.Clear()
 
             CondSup.Salva(cnn, ID)
             CondEsterne.Salva(cnn, ID)

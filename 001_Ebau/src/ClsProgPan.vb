@@ -106,10 +106,7 @@ Public Class ClsProgPan
             cmd.CommandText = "UPDATE prog SET destUso=" & DestUsoIsPublic & ", annoLim=" & AnnoLim & ""
             cmd.ExecuteNonQuery()
         End Try
-        Try
-            CondInt.Salva(cnn, 0)
-        Catch
-        End Try
+        CondInt.Salva(cnn, 0)
 
         Anagr.Salva(cnn)
 

@@ -419,27 +419,27 @@ Public Class ClsTempEst
                 Loop
                 mTsupEst(I) = te
             End If
-            ' Each check widens a bound by a fixed 10 from a start of 0, and only once. A bound
-            ' can therefore still lag the value: a step at 25 moves the maximum from 0 to 10 only.
+            ' Each check widens a bound, from a start of 0, to the multiple of 10 that encloses
+            ' the value: a step at 25 moves the maximum from 0 to 30.
             If mTsupEstMin > mTsupEst(I) Then
-                mTsupEstMin -= 10
+                mTsupEstMin = 10 * Math.Floor(mTsupEst(I) / 10)
             End If
             If mTsupEstMax < mTsupEst(I) Then
-                mTsupEstMax += 10
+                mTsupEstMax = 10 * Math.Ceiling(mTsupEst(I) / 10)
             End If
             If mTsupEstMin > tep Then
-                mTsupEstMin -= 10
+                mTsupEstMin = 10 * Math.Floor(tep / 10)
             End If
             If mTsupEstMax < tep Then
-                mTsupEstMax += 10
+                mTsupEstMax = 10 * Math.Ceiling(tep / 10)
             End If
             If Me.BclimaUte = 1 Then
                 If mTsupEstMin > Me.TseMis(I) Then
-                    mTsupEstMin -= 10
+                    mTsupEstMin = 10 * Math.Floor(Me.TseMis(I) / 10)
                 End If
 
                 If mTsupEstMax < Me.TseMis(I) Then
-                    mTsupEstMax += 10
+                    mTsupEstMax = 10 * Math.Ceiling(Me.TseMis(I) / 10)
                 End If
 
             End If
@@ -475,7 +475,7 @@ Public Class ClsTempEst
                 If Me.BclimaAnno = 1 Then
                     kint = 0
                     For J As Integer = 0 To 23
-                        If I - J < 0 Then
+                        If I - J < 1 Then
                             kint = kint + mTsupEst(I - J + Me.NrStep)
                         Else
                             kint = kint + mTsupEst(I - J)
@@ -577,9 +577,9 @@ Public Class ClsTempEst
         Set(ByVal Value As Integer)
             mParete.CondEsterne.NrStepUte = Value
             ' The arrays are resized before recomputing, because the loops index up to the new
-            ' NrStepUte.
+            ' NrStepUte, and CalcTe up to NrStep.
             ReDim Preserve mAlphaC(NrStepUte)
-            ReDim Preserve mTsupEst(NrStepUte)
+            ReDim Preserve mTsupEst(Math.Max(NrStepUte, NrStep))
             If Me.BcalcAlpha = 1 Then
                 If mParete.CondEsterne.BcalcEps = 1 Then
                     CalcAlphaEpsRegr()
@@ -656,7 +656,9 @@ Public Class ClsTempEst
         End Get
         Set(ByVal Value As Byte)
             mParete.CondEsterne.BcalcEps = Value
-            If Me.BcalcEps = 1 Then
+            If Me.BcalcAlpha = 0 Then
+                CalcTe(Alpha, Eps)
+            ElseIf Me.BcalcEps = 1 Then
                 CalcAlphaEpsRegr()
             Else
                 CalcAlphaRegr()

@@ -8,7 +8,7 @@ Public Class FrmControTerra
     Private Sub FrmTerreno_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
         ' Runs on every activation, including when the form regains focus after the info dialog
         ' closes, so the fields are reloaded from ct each time.
-        If Prog.Pareti.Count < Prog.Pareti.IndexOf(parete) Then
+        If parete Is Nothing OrElse Prog.Pareti.IndexOf(parete) < 0 Then
             parete = New ClsParetePan(Prog.Clima)
         End If
         ct = parete.CondSup.controTerra

@@ -179,7 +179,7 @@ Public Class FrmMainPan
 
     Private Sub MnuItemSalvaNome_Click(sender As Object, e As EventArgs) Handles mnuItemSalvaNome.Click
         Dim SFD As New SaveFileDialog With {.Filter = "File EBAU (*.rw)|*.rw"}
-        SFD.ShowDialog(Me)
+        If SFD.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         sFile = SFD.FileName
 
         ' A cancelled dialog returns an empty FileName.

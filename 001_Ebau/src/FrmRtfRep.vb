@@ -959,9 +959,8 @@ Public Class FrmRtfRep
                 r = t.AddRow
                 r(0).AddParagraph("Trasmittanza limite per accedere alle detrazioni [W/m²K]")
                 r(1).AddParagraph(parete.Udetr.ToString("0.00"))
-                ' This check requires strictly below Udetr, while the minimum-requirement check
-                ' above accepts equality.
-                tupPeriodo = SetComparisonResult(Convert.ToByte(parete.UConfr < parete.Udetr))
+                ' This check, like the minimum-requirement check above, accepts equality.
+                tupPeriodo = SetComparisonResult(Convert.ToByte(parete.UConfr <= parete.Udetr))
                 r(2).AddParagraph.AddFormattedText(CChar(tupPeriodo.Item1), New Font(tupPeriodo.Item3.OriginalFontName, 16) With {.Color = Color.FromRgb(tupPeriodo.Item2.R,
                           tupPeriodo.Item2.G, tupPeriodo.Item2.B)})
                 t.AddRow.Borders.Width = 0

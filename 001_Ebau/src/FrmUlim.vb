@@ -88,7 +88,7 @@ Public Class FrmUlim
     Private Sub CaricaDetr()
         pnlUdetr.Visible = True
         lblUdetr.Text = parete.Udetr.ToString("0.00")
-        Dim risult As Tuple(Of Char, Color, Font) = SetComparisonResult(Convert.ToByte(parete.UConfr < parete.Udetr))
+        Dim risult As Tuple(Of Char, Color, Font) = SetComparisonResult(Convert.ToByte(parete.UConfr <= parete.Udetr))
         lblConfrUdetr.Text = risult.Item1
         lblConfrUdetr.ForeColor = risult.Item2
     End Sub

@@ -131,13 +131,15 @@ Public Class FrmCarDinaMat
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
             ' A copy is assigned so that bmp can be disposed afterwards.
+            Dim OldImg As Image = picUR.Image
             picUR.Image = bmp.Clone()
-            MyG.Dispose()
-            Pnn.Dispose()
-            Fnt.Dispose()
-            bmp.Dispose()
-            BckgBrush.Dispose()
+            If OldImg IsNot Nothing Then OldImg.Dispose()
         End If
+        MyG.Dispose()
+        Pnn.Dispose()
+        Fnt.Dispose()
+        bmp.Dispose()
+        BckgBrush.Dispose()
     End Sub
     Private Sub DisegnaTLam()
         Dim Pnn As New Pen(Color.Black, 0.3)
@@ -163,7 +165,7 @@ Public Class FrmCarDinaMat
         bmp = New Bitmap(picT.ClientSize.Width, picT.ClientSize.Height)
         Dim MyG As Graphics = Graphics.FromImage(bmp)
         strF.Alignment = StringAlignment.Near
-        MyG.FillRectangle(BckgBrush, 0, 0, picUR.ClientSize.Width, picUR.ClientSize.Height)
+        MyG.FillRectangle(BckgBrush, 0, 0, picT.ClientSize.Width, picT.ClientSize.Height)
         MyG.FillRectangle(Brushes.White, bordo, bordo, Lrett, Hrett)
         Tmin = 0
         ' The temperature axis runs from 0 to 80 °C, so the labels read 16, 32, 48 and 64.
@@ -206,13 +208,15 @@ Public Class FrmCarDinaMat
             Pnn.Color = Color.Black
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
+            Dim OldImg As Image = picT.Image
             picT.Image = bmp.Clone()
-            MyG.Dispose()
-            Pnn.Dispose()
-            Fnt.Dispose()
-            bmp.Dispose()
-            BckgBrush.Dispose()
+            If OldImg IsNot Nothing Then OldImg.Dispose()
         End If
+        MyG.Dispose()
+        Pnn.Dispose()
+        Fnt.Dispose()
+        bmp.Dispose()
+        BckgBrush.Dispose()
     End Sub
     Private Sub DisegnaWLam()
         Dim Pnn As New Pen(Color.Black, 0.3)
@@ -275,13 +279,15 @@ Public Class FrmCarDinaMat
             Pnn.Color = Color.Black
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
+            Dim OldImg As Image = picW.Image
             picW.Image = bmp.Clone()
-            MyG.Dispose()
-            Pnn.Dispose()
-            Fnt.Dispose()
-            bmp.Dispose()
-            BckgBrush.Dispose()
+            If OldImg IsNot Nothing Then OldImg.Dispose()
         End If
+        MyG.Dispose()
+        Pnn.Dispose()
+        Fnt.Dispose()
+        bmp.Dispose()
+        BckgBrush.Dispose()
     End Sub
     Private Sub TxtT_TextChanged(sender As Object, e As EventArgs) Handles txtTprog.TextChanged
         CarDina.Tprog = Val(VirgPunto(txtTprog.Text))

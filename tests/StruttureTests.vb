@@ -246,6 +246,9 @@ Public Class StruttureTests
         AggiungiStrato(frm, "ISO", 7, "0")
         Assert.InRange(par.ChiInt, 1, 100)
         frm.grdMat(2, 1).Value = "0.08"
+        ' Il pavimento si disegna capovolto dentro la cornice: il primo strato poggia sul bordo inferiore.
+        Dim img As Drawing.Bitmap = CType(frm.picPar.Image, Drawing.Bitmap)
+        Assert.Equal(Colore("CLS").ToArgb, img.GetPixel(img.Width \ 2, img.Height - 12).ToArgb)
 
         Dim file As String = Db.NuovoFile()
         IO.File.Copy(ZenvozoIO.percorsoAppl & "/PROG/progPan.mdb", file, True)

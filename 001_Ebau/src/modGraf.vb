@@ -273,7 +273,11 @@ Module modGraf
         'PROGR POiCHE LA PARETE PUO' ESSERE SUPERIORE ORIZZONTALE
         If orient = 100 Then Orientaz = par.Orient Else Orientaz = orient
 
-        If pic IsNot Nothing Then pic.Image = Nothing
+        If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
+            Dim oldImg As Image = pic.Image
+            pic.Image = Nothing
+            oldImg.Dispose()
+        End If
         With par.materiali
             ' With no layers the picture box is left empty and no file is written.
             If .Any Then
@@ -334,15 +338,15 @@ Module modGraf
                             If objMat.bUte = 1 Then
                                 ' Orientation -1 mirrors the stack vertically, so the first layer
                                 ' is drawn lowest.
-                                objGraphics.FillRectangle(hatchBrush, x, H - bSopra - yt - sp, xt, sp)
+                                objGraphics.FillRectangle(hatchBrush, x, H - bSotto + bSopra - yt - sp, xt, sp)
                             Else
                                 If objMat.cat = "RWI" Then
-                                    objGraphics.DrawImage(imalanaROCCIA, x, H - bSopra - yt - sp, xt, sp)
+                                    objGraphics.DrawImage(imalanaROCCIA, x, H - bSotto + bSopra - yt - sp, xt, sp)
                                 Else
-                                    objGraphics.FillRectangle(brush, x, H - bSopra - yt - sp, xt, sp)
+                                    objGraphics.FillRectangle(brush, x, H - bSotto + bSopra - yt - sp, xt, sp)
                                 End If
                             End If
-                            objGraphics.DrawRectangle(Pens.Black, x, H - bSopra - yt - sp, xt, sp)
+                            objGraphics.DrawRectangle(Pens.Black, x, H - bSotto + bSopra - yt - sp, xt, sp)
                             yt = yt + sp
                         Case Else
                             If objMat.bUte = 1 Then
@@ -363,7 +367,7 @@ Module modGraf
                 Next
 
                 If bNumeri = 1 Then
-                    ScriviGraf(objGraphics, par, bSx, bDx, bSopra, bSopra, L, H)
+                    ScriviGraf(objGraphics, par, bSx, bDx, bSopra, bSotto, L, H)
                 End If
 
                 objGraphics.Flush()
@@ -371,10 +375,10 @@ Module modGraf
                 ' the file is saved.
                 If pic IsNot Nothing Then pic.Image = CType(objImage.Clone, Image)
                 If sFile <> "" Then objImage.Save(sFile, System.Drawing.Imaging.ImageFormat.Png)
-                objGraphics.Dispose()
-                objImage.Dispose()
             End If
         End With
+        objGraphics.Dispose()
+        objImage.Dispose()
     End Sub
     '***************************************************************
     '***************************************************************
@@ -454,7 +458,7 @@ Module modGraf
         stepYgrad = CInt((h - 2 * bordo) / 5)
         For iY As Int32 = 1 To 4
             objGraphics.DrawLine(Pens.Blue, bordo, bordo + iY * stepYgrad, l - bordo, bordo + iY * stepYgrad)
-            objGraphics.DrawString((valMin + iY * (valMax - valMin) / 5).ToString("0.0") & "°C", objFont1, Brushes.Black, CSng(0), h - bordo - stepYgrad * iY - 4)
+            objGraphics.DrawString((valMin + iY * (valMax - valMin) / 5).ToString("0.0") & If(TipoGraf = 0, "°C", ""), objFont1, Brushes.Black, CSng(0), h - bordo - stepYgrad * iY - 4)
         Next
 
         objGraphics.Flush()
@@ -465,6 +469,7 @@ Module modGraf
         End If
         objGraphics.Dispose()
         objFont1.Dispose()
+        If pic Is Nothing Then objImage.Dispose()
 
         ' Layout {max, min, scaleX, scaleY}; GrafSuPar reads indexes 1 to 3.
         Return New Double() {valMax, valMin, scalaX, scalaY}
@@ -576,6 +581,7 @@ Module modGraf
             pic.Image = objImage
         End If
         objGraphics.Dispose()
+        If pic Is Nothing Then objImage.Dispose()
     End Sub
     '***************************************************************
     '***************************************************************
@@ -891,6 +897,10 @@ Module modGraf
                 Else        'REGIME PERIODICO
                     ' Periodic regime: the X values are plain hour numbers from 1 to Nt, and no
                     ' date labels are used.
+                    If bAnni = 1 Then
+                        cht.Series.Add("Temperatura [°C]")
+                        cht.Series(0).ChartType = SeriesChartType.Line
+                    End If
                     For t As Int32 = 1 To ef.Nt
                         pnt = New DataPoint
                         pnt.SetValueXY(t, New Object() {VirgPunto(ef.T(t, Index).ToString)})
@@ -947,6 +957,10 @@ Module modGraf
                         Next
                     End If
                 Else        'REGIME PERIODICO
+                    If bAnni = 1 Then
+                        cht.Series.Add("Flusso [W/m²]")
+                        cht.Series(0).ChartType = SeriesChartType.Line
+                    End If
                     For t As Int32 = 1 To ef.Nt
                         pnt = New DataPoint
                         pnt.SetValueXY(t, New Object() {VirgPunto(ef(t, Index).ToString)})
@@ -1003,6 +1017,10 @@ Module modGraf
                         Next
                     End If
                 Else        'REGIME PERIODICO
+                    If bAnni = 1 Then
+                        cht.Series.Add("Trasmittanza [W/m²K]")
+                        cht.Series(0).ChartType = SeriesChartType.Line
+                    End If
                     For t As Int32 = 1 To ef.Nt
                         pnt = New DataPoint
                         pnt.SetValueXY(t, New Object() {VirgPunto(ef.Uc(t, Index).ToString)})
@@ -1377,6 +1395,10 @@ Module modGraf
         objGraphics.Flush()
         objGraphics.Dispose()
         pen3.Dispose()
+        pen4.Dispose()
+        pen5.Dispose()
+        pen2.Dispose()
+        objBrushS.Dispose()
         objFont1.Dispose()
     End Sub
     '***************************************************************
@@ -1664,16 +1686,19 @@ Module modGraf
         objGraphics.DrawString("Spessore [cm]", objFont1, Brushes.Black, origX2, origySotto, StringFormat.GenericDefault)
 
         '*****SCRITTURE IN ALTO
+        objFont1.Dispose()
         objFont1 = New Font("MS Sans Serif", sngFont, FontStyle.Bold)
         Dim b As Brush = New SolidBrush(ColVerde)
         objGraphics.DrawString("Pressione di saturazione [Pa]", objFont1, b, origX2, 0, StringFormat.GenericDefault)
         pen3.Color = Color.Black
         objGraphics.DrawString("Temperatura [°C]", objFont1, Brushes.Black, largLegVert, origY - objFont1.Height - 5, StringFormat.GenericDefault)
         objGraphics.DrawString("Pressione nell'interfaccia [Pa]", objFont1, Brushes.Black, origX2, objFont1.Height, StringFormat.GenericDefault)
+        b.Dispose()
         b = New SolidBrush(ColRosso)
         objGraphics.DrawString("Umidità relativa [%]", objFont1, b, origX2, 2 * objFont1.Height, StringFormat.GenericDefault)
 
         '*****DISEGNO SCALA****
+        objFont1.Dispose()
         objFont1 = New Font("MS Sans Serif", sngFont, FontStyle.Regular)
         ' Index is the month. With Index 0 only the frames, grid, thickness labels and titles are
         ' drawn.
@@ -1702,6 +1727,7 @@ Module modGraf
                 objGraphics.DrawString((nstep * 100 / 5).ToString & "%", objFont1, b, urX, y1, myFormatt)
             Next
 
+            pen3.Dispose()
             pen3 = New Pen(Color.Black, 3)
             interf = vap.interfacce.Item(0)
             x1 = largLegVert
@@ -1769,6 +1795,8 @@ Module modGraf
         objGraphics.Dispose()
         pen3.Dispose()
         objFont1.Dispose()
+        b.Dispose()
+        objBrushS.Dispose()
     End Sub
 
 End Module

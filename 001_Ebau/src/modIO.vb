@@ -39,7 +39,7 @@ Module modIO
         Try
             ZenvozoIO.percorsoUte = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\RALVOLIX"
         Catch ex As Exception
-            If ex.Message Like "Documenti" Then
+            If ex.Message Like "*Documenti*" Then
                 Dim dlg As New FolderBrowserDialog With {
                     .Description = "Selezionare la cartella contenente il database utente"
                 }
@@ -117,7 +117,7 @@ Module modIO
                     My.Computer.FileSystem.DeleteFile(My.Computer.FileSystem.SpecialDirectories.Temp & "\RWU.mdb")
                 End If
                 Try
-                    My.Computer.FileSystem.CopyFile(ZenvozoIO.percorsoDb & "\RWU.mdb", ZenvozoIO.percorsoDb & "\RWU.mdb")
+                    My.Computer.FileSystem.CopyFile(ZenvozoIO.percorsoDb & "\RWU.mdb", ZenvozoIO.percorsoDb & "\RWU.temp")
                 Catch exc0 As Exception
                     MessageBox.Show("apri connUte 3 " & exc0.Message)
                 End Try
@@ -156,9 +156,9 @@ Module modIO
         End Try
         Dim b As Integer = bProg
         Dim iNew As Integer
-        ' If the lookup query fails, the wall is saved with ID 1.
+        ' If the lookup query fails, the wall is not saved.
         If reader Is Nothing Then
-            iNew = 1
+            Return b
         Else
             If reader.HasRows Then    ' TROVATO
                 ' For 1 or -1 the dialog's answer R becomes the result, and SalvaArch passes it
@@ -169,7 +169,10 @@ Module modIO
                         .ShowDialog()
                     End With
                     b = frmSalvaProgToArch.R
-                    If b < 0 Then Return b
+                    If b < 0 Then
+                        reader.Close()
+                        Return b
+                    End If
                 ElseIf bProg = 0 Then ' Niente info - chiede per tutti ogni volta
                     Dim risp As DialogResult = MessageBox.Show("Elemento " & par.descr & " già presente. Sovrascrivere?",
                                                                    "Salva", MessageBoxButtons.YesNo)

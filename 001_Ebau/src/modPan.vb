@@ -84,12 +84,12 @@ Module modPan
                 Next
                 If imesefine > 0 Then
                     index = imesefine
-                    ' Maps the leftover month count to a Mese index: 1 and 2 become 11 and 12, 3
-                    ' and above drop by 2 (5 gives 3).
-                    If index < 3 Then
-                        index += 10
+                    ' Maps the leftover month count to a Mese index: 1 to 3 become 10 to 12, 4
+                    ' and above drop by 3 (5 gives 2).
+                    If index < 4 Then
+                        index += 9
                     Else
-                        index -= 2
+                        index -= 3
                     End If
                     .Rows.Add()
                     .Rows(.Rows.Count - 1).HeaderCell.Value = Mese(index) & " " & (nmesi + 1).ToString

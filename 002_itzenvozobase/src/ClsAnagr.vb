@@ -52,7 +52,7 @@ Public Class ClsAnagr
             With cmd
                 .CommandText = sql
                 .Connection = cnn
-                Dim rs As IDataReader = .ExecuteReader
+                Using rs As IDataReader = .ExecuteReader
                 ' Only the first row is read; on an empty or missing table the error is
                 ' swallowed and the fields keep their previous values.
                 rs.Read()
@@ -65,6 +65,7 @@ Public Class ClsAnagr
                 esecutore = rs("esecutore").ToString
                 commento = rs("commento").ToString
                 rs.Close()
+                End Using
             End With
         Catch
         End Try

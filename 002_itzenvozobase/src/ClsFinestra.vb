@@ -194,11 +194,11 @@ Public Class ClsFinestra
         Catch ex As Exception
             cmd.CommandText = "ALTER TABLE finestre ADD indQ INTEGER DEFAULT 0"
             cmd.ExecuteNonQuery()
-            cmd.CommandText = "ALTER TABLE finestre ADD Q DOUBLE DEFAULT 0"
+            cmd.CommandText = "ALTER TABLE finestre ADD Q DOUBLE DEFAULT 1"
             cmd.ExecuteNonQuery()
-            ' Rows that existed before the columns were added get indQ=0 and Q=0, not the default
+            ' Rows that existed before the columns were added get indQ=0 and Q=1, the same default
             ' Q of 1 used in CreaTabella.
-            cmd.CommandText = "UPDATE finestre SET indQ=0, Q=0"
+            cmd.CommandText = "UPDATE finestre SET indQ=0, Q=1"
             cmd.ExecuteNonQuery()
             cmd.CommandText = "UPDATE finestre SET indQ=" & mIndQ & ", Q=" & VirgPunto(mQ.ToString) & " WHERE IDfin=" & ID
             cmd.ExecuteNonQuery()
@@ -742,7 +742,7 @@ Public Class ClsFinestra
         FwVar = 1 - 0.25 / mQ * Fs * Fs
         ' Exp(a*Log(Fs)) is Fs^a. The guard keeps Log off zero and negative angles.
         If Fs > 0 Then
-            FwVar += -8 * Math.Exp((5.2 + 0.7 * mQ) * Math.Log(Fs)) + (7 + 0.25 / mQ) * Math.Exp((5.26 + 0.06 * NrVetri + (0.73 + 0.04 * NrVetri)) * mQ * Math.Log(Fs))
+            FwVar += -8 * Math.Exp((5.2 + 0.7 * mQ) * Math.Log(Fs)) + (7 + 0.25 / mQ) * Math.Exp((5.26 + 0.06 * NrVetri + (0.73 + 0.04 * NrVetri) * mQ) * Math.Log(Fs))
         End If
         If FwVar < 0 Then FwVar = 0
 
@@ -944,9 +944,9 @@ Public Class ClsFinestra
                 If trasp(1).epsInt <= 0.8 Then NrVetriBasso += 1
                 For k As Integer = 2 To trasp.NrVetri
                     If k = trasp.NrVetri Then
-                        If trasp(1).epsEst <= 0.8 Then NrVetriBasso += 1
+                        If trasp(k).epsEst <= 0.8 Then NrVetriBasso += 1
                     Else
-                        If trasp(1).epsInt <= 0.8 Or trasp(1).epsEst <= 0.8 Then NrVetriBasso += 1
+                        If trasp(k).epsInt <= 0.8 Or trasp(k).epsEst <= 0.8 Then NrVetriBasso += 1
                     End If
                 Next
                 ' At least two panes not counted as low select this table. Otherwise the second
@@ -1023,7 +1023,11 @@ Public Class ClsFinestra
         End Get
         Set(ByVal value As Double)
             mFf = value
-            trasp.Area = (1 - mFf) * mArea
+            If mBopa = 2 Then
+                pann.Area = (1 - mFf) * mArea
+            Else
+                trasp.Area = (1 - mFf) * mArea
+            End If
             telaio.Area = mFf * mArea
             If mTipoDato >= 1 Then CalcU()
         End Set
@@ -1304,12 +1308,12 @@ Public Class ClsFinestra
         Next
     End Sub
     ''' <summary>
-    ''' Only orientations with units are written. Rows for the others keep their earlier values.
+    ''' All nine orientations are written, zeros included.
     ''' </summary>
     Public Sub SalvaOrient(ByRef cnn As OleDbConnection, ID As Integer)
         Dim cmd As New OleDbCommand("", cnn)
         For i As Integer = 0 To 8
-            If mNr(i) > 0 Then
+            If mNr(i) >= 0 Then
                 ombre.Salva(cnn, ID, i)
                 cmd.CommandText = "UPDATE finOrient SET nr=" & mNr(i) & " WHERE IDfin=" & ID & " AND orient=" & i
                 cmd.ExecuteNonQuery()

@@ -155,6 +155,8 @@ Public Class ClsMateriale
             .descr = descr
             .descrMulti = descrMulti
             .pdfscheda = pdfscheda
+            .resDebVent = resDebVent
+            .resDebVentEst = resDebVentEst
             .Spess = mSpess
             .B = mB
             .Lambda = mLambda
@@ -695,6 +697,8 @@ Public Class ClsMateriale
             If ex.Message Like "*no such table*" Then
                 ZenvozoIO.CreaTabMateriali(cnn)
                 cmd.ExecuteNonQuery()
+            Else
+                Throw
             End If
         End Try
         If Not String.IsNullOrEmpty(azienda) Then
@@ -803,6 +807,8 @@ Public Class ClsMateriale
             If ex.Message Like "*no such table*" Then
                 ZenvozoIO.CreaTabMateriali(cnn)
                 cmd.ExecuteNonQuery()
+            Else
+                Throw
             End If
         End Try
         If Not String.IsNullOrEmpty(azienda) Then

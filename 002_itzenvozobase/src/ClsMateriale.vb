@@ -12,11 +12,13 @@ Public Class ClsNodo
         ' fresh grid, which the loops replace with copies of this one.
         c.M = mM
         c.N = mN
-        For i = 0 To mM + 4
-            For j = 0 To mN + 4
-                c.mat(i, j) = mat(i, j).Clone
+        If c.mat IsNot Nothing Then
+            For i = 0 To mM + 4
+                For j = 0 To mN + 4
+                    c.mat(i, j) = mat(i, j).Clone
+                Next
             Next
-        Next
+        End If
         Return c
     End Function
     Public Property M As Int32
@@ -180,6 +182,7 @@ Public Class ClsOmbre
             dr = cmd.ExecuteReader
         Catch ex As Exception
             ' A failed query returns without error and leaves all values at their defaults.
+            cmd.Dispose()
             Exit Sub
         End Try
         Dim indOr, i As Integer
@@ -201,6 +204,8 @@ Public Class ClsOmbre
             mAng(1, indOr) = dr("angAggOrizz")
             mAng(2, indOr) = dr("angAggVert")
         End While
+        dr.Close()
+        cmd.Dispose()
         ' Factors are recomputed once after reading, for all nine orientations, including those
         ' that had no row.
         For i = 0 To 2
@@ -240,6 +245,7 @@ Public Class ClsOmbre
                 CalcOmbre(i, indOr)
             Next
         End While
+        dr.Close()
         cmd.Dispose()
 
     End Sub

@@ -79,11 +79,12 @@ Public Class ClsPareteLeto
         If materiali.Count > 0 Then pt.CalcMassaSup()
         pt.Spess = Me.mSpess : pt.MassaSup = Me.mMassaSup
         pt.Area = Me.mArea
-        If materiali.Count > 0 Then CalcU()
-        pt.Rse = Me.mRse : pt.Rsi = Me.mRsi : pt.Bint = Me.mBint
+        If materiali.Count > 0 Then pt.CalcU()
+        pt.Bint = Me.mBint : pt.Rse = Me.mRse : pt.Rsi = Me.mRsi
         pt.U = Me.mU : pt.Yie = Me.mYie : pt.ChiInt = Me.mChiInt
         pt.SupEst = Me.SupEst.Clone : pt.ChiEst = Me.mChiEst
         pt.tipoDato = tipoDato : pt.bChius = bChius : pt.tipoInv = tipoInv : pt.posIso = posIso
+        pt.bDivInt = bDivInt
         pt.spessIso = spessIso : pt.UanteOp = UanteOp : pt.isolante = isolante : pt.indDB = indDB
         ' Writing through the indexer recomputes pt.Area from the copied slots. This replaces the
         ' value assigned from mArea a few lines above.
@@ -312,10 +313,12 @@ Public Class ClsPareteLeto
                     End Try
                     indO += 1
                 End While
+                dr.Close()
 
             End If
         Catch
         End Try
+        comm.Dispose()
     End Sub
 
     ''' <summary>
@@ -596,10 +599,9 @@ Public Class ClsPareteLeto
     Public Sub SalvaOrient(ByRef cnn As OleDbConnection, ByVal ID As Integer)
         Dim comm As New OleDbCommand("", cnn)
         For i As Integer = 0 To 8
-            ' Only slots with an area above zero are written, and that includes their shading. If
-            ' a slot has been set back to zero, its stored area and shading stay as they were in
-            ' the database.
-            If mAreeOrient(i) > 0 Then
+            ' Only slots with an area of zero or above are written, and that includes their
+            ' shading. A slot set back to zero is written as zero in the database.
+            If mAreeOrient(i) >= 0 Then
                 Ombre.Salva(cnn, ID, i)
                 comm.CommandText = "UPDATE parOrient SET area=" & ZenvozoUtil.VirgPunto(mAreeOrient(i).ToString) & " WHERE IDpar=" & ID & " AND orient=" & i
                 comm.ExecuteNonQuery()

@@ -12,8 +12,8 @@ Private mLungh As Double = 1
             Clone.materiali.Add(nmat)
         Next
         If Me.materiali.Any Then
-            CalcMassaSup()
-            CalcU()
+            Clone.CalcMassaSup()
+            Clone.CalcU()
         End If
         Clone.Spess = Me.mSpess
         Clone.MassaSup = Me.mMassaSup

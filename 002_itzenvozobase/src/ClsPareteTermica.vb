@@ -40,12 +40,12 @@ Public Class ClsPareteTermica
         Mat.Spess = mSpess
         Mat.MassaSup = mMassaSup
         Mat.Area = mArea
-        If materiali.Any Then CalcU()
+        If materiali.Any Then Mat.CalcU()
+        Mat.Bint = mBint
         Mat.Rse = mRse
         Mat.Rsi = mRsi
         ' The setters of Rse, Rsi and Bint recompute U, Yie and Chi on the clone (Bint also resets
         ' Rse and Rsi from orientation). The source values are therefore copied after them.
-        Mat.Bint = mBint
         Mat.U = mU
         Mat.Yie = mYie
         Mat.ChiInt = mChiInt
@@ -126,6 +126,7 @@ Public Class ClsPareteTermica
         Set(ByVal value As Double)
             mRsi = value
             CalcU()
+            CalcF()
         End Set
     End Property
     Public Overridable Property Rse As Double
@@ -300,7 +301,7 @@ Public Class ClsPareteTermica
                             ' This swaps the layer's plain resistance, already added above, for
                             ' the ventilated one.
                             mRes += Mat.resDebVent - Mat.Res
-                            mResEst += Mat.resDebVentEst - Mat.ResEst
+                            mResEst += Mat.resDebVentEst
                         End If
                     Case 2              'strato ventilato
                         mBvent = i
@@ -463,8 +464,8 @@ Public Class ClsPareteTermica
             CalcRs()
         End Try
         ' With layers present, U, Chi and Yie read above are replaced by the computed values.
-        CalcU()
-        CalcF()
+        If materiali.Any Then CalcU()
+        If materiali.Any Then CalcF()
         DR.Close()
         cmd.Dispose()
         SupEst.Apri(cnn, tabella, IDtab, ID)

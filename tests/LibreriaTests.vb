@@ -30,6 +30,10 @@ Public Class LibreriaTests
         Assert.Equal(0.3, r.Alpha, 6)
         Assert.Equal(0.8, r.Eps, 6)
         Assert.Equal("Bianco", r.nome)
+        ' La riga 1, scritta prima delle colonne, tiene l'assorbimento predefinito con cui si leggeva.
+        Dim r1 As New ClsSupEsterna
+        r1.Apri(cn, "pareti", "IDpar", 1)
+        Assert.Equal(0.6, r1.Alpha, 6)
         cn.Close()
     End Sub
 

@@ -256,7 +256,7 @@ Public Class ClsSupEsterna
           cmd.CommandText = "ALTER TABLE " & tabella & " ADD alpha DOUBLE DEFAULT 0.6"
           cmd.ExecuteNonQuery()
 
-          cmd.CommandText = "UPDATE " & tabella & " SET alpha=0.9"
+          cmd.CommandText = "UPDATE " & tabella & " SET alpha=0.6"
           cmd.ExecuteNonQuery()
         Catch ex2 As Exception
         End Try
@@ -322,14 +322,23 @@ Public Class ClsSupEsterna
 
     Catch ex As Exception
 
-      cmd.CommandText = "ALTER TABLE " & tabella & " ADD azienda TEXT"
-      cmd.ExecuteNonQuery()
+      Try
+        cmd.CommandText = "ALTER TABLE " & tabella & " ADD azienda TEXT"
+        cmd.ExecuteNonQuery()
+      Catch
+      End Try
 
-      cmd.CommandText = "ALTER TABLE " & tabella & " ADD nome TEXT"
-      cmd.ExecuteNonQuery()
+      Try
+        cmd.CommandText = "ALTER TABLE " & tabella & " ADD nome TEXT"
+        cmd.ExecuteNonQuery()
+      Catch
+      End Try
 
-      cmd.CommandText = "ALTER TABLE " & tabella & " ADD codice TEXT"
-      cmd.ExecuteNonQuery()
+      Try
+        cmd.CommandText = "ALTER TABLE " & tabella & " ADD codice TEXT"
+        cmd.ExecuteNonQuery()
+      Catch
+      End Try
 
       cmd.CommandText = "UPDATE " & tabella & " SET azienda='', nome='', codice=''"
       cmd.ExecuteNonQuery()
@@ -374,7 +383,7 @@ Public Class ClsSupEsterna
           cmd.CommandText = "ALTER TABLE " & tabella & " ADD alpha DOUBLE DEFAULT 0.6"
           cmd.ExecuteNonQuery()
 
-          cmd.CommandText = "UPDATE " & tabella & " SET alpha=0.9"
+          cmd.CommandText = "UPDATE " & tabella & " SET alpha=0.6"
           cmd.ExecuteNonQuery()
         Catch ex2 As Exception
         End Try
@@ -468,7 +477,7 @@ Public Class ClsSupEsterna
   ''' </summary>
   Private Sub CreaTabella(ByRef cnn As SQLiteConnection, tabella As String, IDtab As String)
     Dim qry As String = "CREATE TABLE " & tabella & "(" &
-            vbCrLf & vbTab & "    ID INTEGER DEFAULT 0," &
+            vbCrLf & vbTab & "    " & IDtab & " INTEGER DEFAULT 0," &
             vbCrLf & vbTab & "    azienda TEXT," &
             vbCrLf & vbTab & "    nome TEXT," &
             vbCrLf & "        codice TEXT," &
@@ -488,7 +497,7 @@ Public Class ClsSupEsterna
 
   Private Sub CreaTabella(ByRef cnn As OleDb.OleDbConnection, tabella As String, IDtab As String)
     Dim qry As String = "CREATE TABLE " & tabella & "(" &
-            vbCrLf & vbTab & "    ID INTEGER DEFAULT 0," &
+            vbCrLf & vbTab & "    " & IDtab & " INTEGER DEFAULT 0," &
             vbCrLf & vbTab & "    azienda TEXT," &
             vbCrLf & vbTab & "    nome TEXT," &
             vbCrLf & "        codice TEXT," &

@@ -113,6 +113,7 @@ Public Class ClsTelaio
         Catch
         End Try
         mIndMat = DR("mat")
+        nomeMat = nomiMat(mIndMat)
         Try
             mTipoMat = DR("tipoMat")
         Catch ex As Exception
@@ -142,6 +143,7 @@ Public Class ClsTelaio
             Catch
             End Try
             mIndMat = dr("mat")
+            nomeMat = nomiMat(mIndMat)
             Try
                 mTipoMat = dr("tipoMat")
             Catch ex As Exception
@@ -173,6 +175,7 @@ Public Class ClsTelaio
             Catch
             End Try
             mIndMat = dr("mat")
+            nomeMat = nomiMat(mIndMat)
             Try
                 mTipoMat = dr("tipoMat")
             Catch ex As Exception
@@ -238,6 +241,8 @@ Public Class ClsTelaio
     Public Function Clone() As ClsTelaio
         Dim tel As New ClsTelaio
         With tel
+            .descr = descr
+            .TipoDato = mTipoDato
             .IndMat = mIndMat
             .TipoMat = mTipoMat
             .Spess = mSpess
@@ -335,9 +340,9 @@ Public Class ClsTelaio
             Return mAfe
         End Get
         Set(value As Double)
-            ' Every area setter reruns the metal formula, whatever mIndMat or mTipoDato is.
+            ' Every area setter reruns the metal formula for metal frames, whatever mTipoDato is.
             mAfe = value
-            Call CalcUmet()
+            If mIndMat = 6 OrElse mIndMat = 7 Then Call CalcUmet()
         End Set
     End Property
     Public Property Afi As Double
@@ -346,7 +351,7 @@ Public Class ClsTelaio
         End Get
         Set(value As Double)
             mAfi = value
-            Call CalcUmet()
+            If mIndMat = 6 OrElse mIndMat = 7 Then Call CalcUmet()
         End Set
     End Property
     Public Property Afde As Double
@@ -355,7 +360,7 @@ Public Class ClsTelaio
         End Get
         Set(value As Double)
             mAfde = value
-            Call CalcUmet()
+            If mIndMat = 6 OrElse mIndMat = 7 Then Call CalcUmet()
         End Set
     End Property
     Public Property Afdi As Double
@@ -364,7 +369,7 @@ Public Class ClsTelaio
         End Get
         Set(value As Double)
             mAfdi = value
-            Call CalcUmet()
+            If mIndMat = 6 OrElse mIndMat = 7 Then Call CalcUmet()
         End Set
     End Property
 

@@ -302,13 +302,14 @@ Public Class ClsTrasp
     Public Function Clone() As ClsTrasp
         Clone = New ClsTrasp
         With Clone
+            .descr = descr
             .Area = mArea
             .bCalcU = bCalcU
             .bCalcG = bCalcG
             ' NrVetri must be set before the panes are copied, because the Vetro setter takes the
             ' inner emissivity and Rsi only when the index equals NrVetri. Setting Incl runs CalcU
-            ' on the new object's default panes and gaps. G and U are therefore assigned last, so
-            ' the copy keeps this object's results.
+            ' on the new object's default panes and gaps. G, U, Tau and Q are therefore assigned
+            ' last, so the copy keeps this object's results.
             .NrVetri = mNrVetri
             .Incl = mIncl
             For i = 1 To 3
@@ -320,6 +321,8 @@ Public Class ClsTrasp
             .EpsEst = mEpsEst
             .G = mg
             .U = mU
+            .mTau = mTau
+            .mq = mq
         End With
     End Function
     Public Property Area As Double

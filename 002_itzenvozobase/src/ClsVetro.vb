@@ -71,8 +71,8 @@ Public Class ClsVetro
     ''' </summary>
     Public Sub Apri(ByRef DR As OleDbDataReader)
         descr = DR("descr").ToString
-        mSpess = DR("spess")
-        mLambda = DR("lambda")
+        Spess = DR("spess")
+        Lambda = DR("lambda")
         ' Emissivities are read separately so that a table without those columns keeps the current
         ' values, which default to 0.837.
         Try
@@ -97,8 +97,8 @@ Public Class ClsVetro
             If DR.HasRows Then
                 DR.Read()
                 descr = DR("descr").ToString
-                mSpess = DR("spess")
-                mLambda = DR("lambda")
+                Spess = DR("spess")
+                Lambda = DR("lambda")
                 Try
                     epsInt = DR("epsInt")
                     epsEst = DR("epsEst")
@@ -123,8 +123,8 @@ Public Class ClsVetro
             If DR.HasRows Then
                 DR.Read()
                 descr = DR("descr").ToString
-                mSpess = DR("spess")
-                mLambda = DR("lambda")
+                Spess = DR("spess")
+                Lambda = DR("lambda")
                 Try
                     epsInt = DR("epsInt")
                     epsEst = DR("epsEst")

@@ -593,6 +593,9 @@ Public Class ClsTerra
                     End Select
                     Muro.Apri(cnn, ID, IDterr, CInt(DR("tipoPar")))
                 End While
+                DR.Close()
+            Else
+                DR.Close()
             End If
         Else
             'versione vecchia
@@ -678,8 +681,8 @@ Public Class ClsTerra
     End Sub
 
     ''' <summary>
-    ''' Reads the header from the caller's reader, which must already be on a row. Muri is not
-    ''' cleared here, so loaded walls are appended after any walls already present.
+    ''' Reads the header from the caller's reader, which must already be on a row. Muri is
+    ''' cleared here, so only the loaded walls remain.
     ''' </summary>
     Public Overridable Sub Apri(ByRef DR As OleDbDataReader, ByRef cnn As OleDbConnection, ByVal ID As Integer, ByVal IDterr As Integer)
         Dim cmd As OleDbCommand
@@ -702,6 +705,7 @@ Public Class ClsTerra
             cmd.CommandText = "SELECT * FROM terraElem WHERE ID=" & ID & " ORDER BY tipoPar"
         End If
         DRElem = cmd.ExecuteReader
+        Muri.Clear()
         While DRElem.Read
             Dim Muro As New ClsElemTerra
             Select Case CInt(DRElem("tipoPar"))
@@ -728,7 +732,7 @@ Public Class ClsTerra
     ''' <remarks></remarks>
     Public Sub Apri(ByRef cnn As SQLiteConnection, ByVal ID As Integer)
         Dim cmd As SQLiteCommand
-        Dim dr As SQLiteDataReader
+        Dim dr As SQLiteDataReader = Nothing
         Dim B As Double
         Dim L As Double
         cmd = New SQLiteCommand("SELECT * FROM terreno WHERE IDponte=" & ID, cnn)
@@ -761,6 +765,8 @@ Public Class ClsTerra
                 dr.Close()
             End If
         Catch ex As Exception
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
     End Sub
 
@@ -772,15 +778,14 @@ Public Class ClsTerra
     ''' <remarks></remarks>
     Public Sub Apri(ByRef cnn As OleDbConnection, ByVal ID As Integer)
         Dim cmd As OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         Dim B As Double
         Dim L As Double
         cmd = New OleDbCommand("SELECT * FROM terreno WHERE IDponte = " & ID, cnn)
         Try
             dr = cmd.ExecuteReader
             If dr IsNot Nothing Then
-                If Not dr.IsClosed Then
-                    dr.Read()
+                If Not dr.IsClosed AndAlso dr.Read() Then
                     mTerra.ID = CType(dr("IDterr"), Integer)
                     Try
                         'ora nelle tabelle
@@ -805,6 +810,8 @@ Public Class ClsTerra
                 End If
             End If
         Catch ex As Exception
+        Finally
+            If dr IsNot Nothing AndAlso Not dr.IsClosed Then dr.Close()
         End Try
 
     End Sub
@@ -874,6 +881,9 @@ Public Class ClsTerra
                     End Select
                     muro.Apri(cnn, ID, IDterr, CInt(DR("tipoPar")))
                 End While
+                DR.Close()
+            Else
+                DR.Close()
             End If
         Else
             'versione vecchia
@@ -1070,7 +1080,10 @@ Public Class ClsTerra
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
-            CreaTabella(cnn)
+            Try
+                CreaTabella(cnn)
+            Catch
+            End Try
         End Try
         Try
             cmd.CommandText = "INSERT INTO terra (ID,IDterr,bVesp,descr,tipoTerr,lambda) VALUES (" & ID & "," & IDterr & "," & mBvesp & ",'" & ZenvozoUtil.Apo2(descr) & "'," & mTipoTerr & "," & ZenvozoUtil.VirgPunto(mTerra.Lambda.ToString) & ")"

@@ -40,8 +40,9 @@ Public Class ClsOscur
 
     Public Sub Apri(ByRef cnn As OleDb.OleDbConnection, ByVal IDfin As Integer)
         Dim comm As New OleDb.OleDbCommand("SELECT * FROM finOsc WHERE IDfin=" & IDfin, cnn)
+        Dim DR As OleDb.OleDbDataReader = Nothing
         Try
-            Dim DR As OleDb.OleDbDataReader = comm.ExecuteReader
+            DR = comm.ExecuteReader
             DR.Read()
             mTipoTapp = DR("tipotapp")
             mPerm = DR("perm")
@@ -49,7 +50,8 @@ Public Class ClsOscur
             DR.Close()
             comm.Dispose()
         Catch ex As Exception
-
+            If DR IsNot Nothing Then DR.Close()
+            comm.Dispose()
         End Try
     End Sub
     Public Sub Apri(ByRef cnn As SQLite.SQLiteConnection, ByVal IDfin As Integer)
@@ -74,7 +76,8 @@ Public Class ClsOscur
             DR.Close()
             comm.Dispose()
         Catch ex As Exception
-
+            DR.Close()
+            comm.Dispose()
         End Try
     End Sub
 
@@ -238,15 +241,16 @@ Public Class ClsScherm
         mBesterna = DR("bEsterna")
         mFshut = DR("Fshut")
         mTau = DR("tau")
-        mRho = DR("rho")
+        Rho = DR("rho")
         ' A factor of 0 with no screen type is read as 1, which means no reduction.
         If mTipo = 0 And mFshut = 0 Then mFshut = 1
     End Sub
 
     Public Sub Apri(ByRef cnn As OleDb.OleDbConnection, ByVal IDfin As Integer)
         Dim comm As New OleDb.OleDbCommand("SELECT * FROM finScherm WHERE IDfin=" & IDfin, cnn)
+        Dim DR As OleDb.OleDbDataReader = Nothing
         Try
-            Dim DR As OleDb.OleDbDataReader = comm.ExecuteReader
+            DR = comm.ExecuteReader
             DR.Read()
             mTipoCalc = DR("tipoCalc")
             mTipo = DR("tipo")
@@ -254,12 +258,13 @@ Public Class ClsScherm
             mBesterna = DR("bEsterna")
             mFshut = DR("Fshut")
             mTau = DR("tau")
-            mRho = DR("rho")
+            Rho = DR("rho")
             If mTipo = 0 And mFshut = 0 Then mFshut = 1
             DR.Close()
             comm.Dispose()
         Catch ex As Exception
-
+            If DR IsNot Nothing Then DR.Close()
+            comm.Dispose()
         End Try
     End Sub
 
@@ -278,6 +283,7 @@ Public Class ClsScherm
         End Try
         ' Each fallback column name below is tried when the finScherm name is missing, so that
         ' rows read from finestre also load.
+        Try
         DR.Read()
         Try
             mTipoCalc = DR("tipoCalc")
@@ -302,10 +308,14 @@ Public Class ClsScherm
             mFshut = DR("rid")
         End Try
             mTau = DR("tau")
-            mRho = DR("rho")
+            Rho = DR("rho")
             If mTipo = 0 And mFshut = 0 Then mFshut = 1
             DR.Close()
             comm.Dispose()
+        Catch
+            DR.Close()
+            comm.Dispose()
+        End Try
     End Sub
 
     Private Sub CreaTabella(ByRef cnn As SQLite.SQLiteConnection)

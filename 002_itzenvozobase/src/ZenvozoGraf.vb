@@ -49,7 +49,8 @@ Public NotInheritable Class ZenvozoGraf
             gr.DrawImage(Img, 0, 0, CInt(newW), CInt(newH))
 
             ' The caller gets a new image; the source image is left untouched.
-            Return imgBmp.Clone
+            gr.Dispose()
+            Return imgBmp
         End With
     End Function
 
@@ -58,7 +59,7 @@ Public NotInheritable Class ZenvozoGraf
         Dim imgBmp As Bitmap, gr As Graphics
 
         ' Now.ToBinary makes the temp file name differ between calls.
-        Dim sFoto As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\foto" & Now.ToBinary & "Rid.png"
+        Dim sFoto As String = My.Computer.FileSystem.SpecialDirectories.Temp & "\foto" & Now.ToBinary & "Rid.jpg"
         Dim img As Image
 
         Try
@@ -91,6 +92,9 @@ Public NotInheritable Class ZenvozoGraf
             gr.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
             gr.DrawImage(img, 0, 0, CInt(newW), CInt(newH))
             imgBmp.Save(sFoto, System.Drawing.Imaging.ImageFormat.Jpeg)
+            gr.Dispose()
+            imgBmp.Dispose()
+            img.Dispose()
 
             Return sFoto
         End With
@@ -201,12 +205,20 @@ Public NotInheritable Class ZenvozoGraf
             orientam = orient
         End If
 
-        If pic IsNot Nothing Then pic.Image = Nothing
+        If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
+            Dim oldImg As Image = pic.Image
+            pic.Image = Nothing
+            oldImg.Dispose()
+        End If
 
         With par.materiali
             ' With no layers the sub returns before drawing, so the picture stays empty and no
             ' file is written.
-            If .Count = 0 Then Exit Sub
+            If .Count = 0 Then
+                gBack.Dispose()
+                bmpBackImg.Dispose()
+                Exit Sub
+            End If
 
             gBack.FillRectangle(Brushes.White, 0, 0, L, H)
             gBack.DrawRectangle(Pens.Black, bSx, bSopra, L - bSx - bDx, H - bSopra - bSotto)
@@ -254,11 +266,11 @@ Public NotInheritable Class ZenvozoGraf
                     Case -1 'orientamento esterno a dx, interno a sx
                         If mat.bUte = 1 Then
                             ' Layers are laid from the bottom up, so the first layer sits lowest.
-                            gBack.FillRectangle(hatch, x, H - bSopra - y - hStrato, W, hStrato)
+                            gBack.FillRectangle(hatch, x, H - bSotto + bSopra - y - hStrato, W, hStrato)
                         Else
-                            gBack.FillRectangle(brush, x, H - bSopra - y - hStrato, W, hStrato)
+                            gBack.FillRectangle(brush, x, H - bSotto + bSopra - y - hStrato, W, hStrato)
                         End If
-                        gBack.DrawRectangle(Pens.Black, x, H - bSopra - y - hStrato, W, hStrato)
+                        gBack.DrawRectangle(Pens.Black, x, H - bSotto + bSopra - y - hStrato, W, hStrato)
                         y += hStrato
 
                     Case Else 'orientamento interno a dx, esterno a sx
@@ -303,7 +315,10 @@ Public NotInheritable Class ZenvozoGraf
         Dim fnt As New Font("MS Sans Serif", 10)
 
         With par.materiali
-            If .Count = 0 Then Exit Sub
+            If .Count = 0 Then
+                fnt.Dispose()
+                Exit Sub
+            End If
 
             If par.Orient > 0 Then
                 x = bSx
@@ -332,7 +347,7 @@ Public NotInheritable Class ZenvozoGraf
                         y += hStrato
 
                     Case -1 'orientamento esterno a dx, interno a sx
-                        g.DrawString(n.ToString, fnt, Brushes.Black, L - bDx, H - bSopra - y - hStrato / 2 - fnt.Size / 2)
+                        g.DrawString(n.ToString, fnt, Brushes.Black, L - bDx, H - bSotto + bSopra - y - hStrato / 2 - fnt.Size / 2)
                         y += hStrato
 
                     Case Else 'orientamento interno a dx, esterno a sx
@@ -344,6 +359,7 @@ Public NotInheritable Class ZenvozoGraf
         End With
 
         g.Flush()
+        fnt.Dispose()
     End Sub
 
     '--- per materiali ad inerzia invisibile, veglia - tslEstrem - tslStanza - tslGiorn

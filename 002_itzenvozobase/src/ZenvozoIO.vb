@@ -77,7 +77,7 @@ Public NotInheritable Class ZenvozoIO
         Try
             percorsoUte = My.Computer.FileSystem.SpecialDirectories.MyDocuments & "\Software ZENVOZO"
         Catch ex As System.Exception
-            If ex.Message Like "Documenti" Then
+            If ex.Message Like "*Documenti*" Then
                 Dim fo As New System.Windows.Forms.FolderBrowserDialog
                 fo.Description = "Selezionare la cartella contenente il database utente"
                 fo.ShowDialog()
@@ -224,6 +224,11 @@ Public NotInheritable Class ZenvozoIO
                 Exit For
             End If
         Next
+        If connUte.State = ConnectionState.Open Then connUte.Close()
+        ' Closing hands the handle back to the pool, so the pools are cleared to release the file.
+        SQLiteConnection.ClearAllPools()
+        ChiudiConnServer()
+        bDatiServer = False
         ' Keeps only the folder, without the trailing separator: "C:\dati\zenvozoU.db" gives
         ' "C:\dati".
         percorsoDb = sPath.Substring(0, iCh)
@@ -769,7 +774,7 @@ Public NotInheritable Class ZenvozoIO
             With tel
                 .IndMat = rs("mat")
                 Try
-                    .TipoDato = rs("tipoMat")
+                    .TipoMat = rs("tipoMat")
                 Catch ex As Exception
                 End Try
                 .Spess = rs("spess")

@@ -34,8 +34,8 @@ Public NotInheritable Class ZenvozoUtil
         giorni = CInt(Fix((ore - orePassate) / 24)) + 1
         orario = ore - orePassate - (giorni - 1) * 24
         ' Exactly 8760 runs past December into month 13, which GiorniMese counts as 31 days. This
-        ' folds it back to 1 January of the same year at 00:00.
-        If ore = 8760 Then mes = 1
+        ' folds it back to 1 January of the following year at 00:00.
+        If ore = 8760 Then mes = 1 : anni = anni + 1
         Dim dt As New DateTime(2015 + anni, mes, giorni, orario, 0, 0)
         OraToData = dt
     End Function

@@ -72,7 +72,7 @@ Public Class ClsElemTerra
 
     Public Sub Apri(ByRef cnn As OleDbConnection, ByVal ID As Integer, ByVal IDterr As Integer, ByVal tipoPar As Integer)
         Dim cmd As OleDbCommand
-        Dim dr As OleDbDataReader
+        Dim dr As OleDbDataReader = Nothing
         cmd = New OleDbCommand("SELECT * FROM terraElem WHERE ID=" & ID & " AND IDterr=" & IDterr & " AND tipoPar=" & tipoPar, cnn)
         ' U is zeroed first, so a missing row or table leaves U at 0. The other fields keep their
         ' earlier values.
@@ -93,11 +93,13 @@ Public Class ClsElemTerra
             Alpha = CDbl(dr!Alpha)
             dr.Close()
         Catch
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Sub
     Public Sub Apri(ByRef cnn As SQLiteConnection, ByVal ID As Integer, ByVal IDterr As Integer, ByVal tipoPar As Integer)
         Dim cmd As SQLiteCommand
-        Dim dr As SQLiteDataReader
+        Dim dr As SQLiteDataReader = Nothing
         cmd = New SQLiteCommand("SELECT * FROM terraElem WHERE ID=" & ID & " AND IDterr=" & IDterr & " AND tipoPar=" & tipoPar, cnn)
         U = 0
         Try
@@ -114,6 +116,8 @@ Public Class ClsElemTerra
             Alpha = CDbl(dr!Alpha)
             dr.Close()
         Catch
+        Finally
+            If dr IsNot Nothing Then dr.Close()
         End Try
     End Sub
     Private Sub CreaTabella(ByRef cnn As OleDbConnection)

@@ -75,7 +75,10 @@ Public Class ClsFinestra
         telaio.Salva(cnn, ID)
         trasp.Salva(cnn, ID)
         ' The glazing joint is saved unless the element is fully opaque (mBopa 2). The panel joint
-        ' is saved only when a panel exists (mBopa 1 or 2).
+        ' is saved only when a panel exists (mBopa 1 or 2). Each joint's Salva replaces only its
+        ' own tipo, so the element's joint rows are cleared here first.
+        cmd.CommandText = "DELETE FROM finGiunti WHERE IDfin=" & ID
+        Try : cmd.ExecuteNonQuery() : Catch ex As Exception : End Try
         If mBopa < 2 Then giuntoTrasp.Salva(cnn, ID, 1)
         If mBopa > 0 Then giuntoPann.Salva(cnn, ID, 2)
         pann.Salva(cnn, "pannelli", "pannMat", "IDfin", ID, "", 0)
@@ -211,6 +214,8 @@ Public Class ClsFinestra
         oscur.Salva(cnn, ID)
         telaio.Salva(cnn, ID)
         trasp.Salva(cnn, ID)
+        cmd.CommandText = "DELETE FROM finGiunti WHERE IDfin=" & ID
+        Try : cmd.ExecuteNonQuery() : Catch ex As Exception : End Try
         If mBopa < 2 Then giuntoTrasp.Salva(cnn, ID, 1)
         If mBopa > 0 Then giuntoPann.Salva(cnn, ID, 2)
         pann.Salva(cnn, "pannelli", "pannMat", "IDfin", ID, "", 0)

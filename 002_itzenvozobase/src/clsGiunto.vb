@@ -30,10 +30,10 @@ Public Class ClsGiunto
         Else
             Tname = "finGiunti" : sInd = "IDfin"
         End If
-        ' Delete then insert keeps one row per ID. For windows the delete ignores tipo, so saving
-        ' any type removes rows of every type for that window. Any delete error is read as a
+        ' Delete then insert keeps one row per ID. For windows the delete also matches tipo, so
+        ' rows of other types for that window are kept. Any delete error is read as a
         ' missing table, and CreaTabella then raises if the table does exist.
-        cmd.CommandText = "DELETE FROM " & Tname & " WHERE " & sInd & " = " & ID
+        cmd.CommandText = "DELETE FROM " & Tname & " WHERE " & sInd & " = " & ID & If(ti = 0, "", " AND tipo=" & ti)
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -91,7 +91,7 @@ Public Class ClsGiunto
         Else
             Tname = "finGiunti" : sInd = "IDfin"
         End If
-        cmd.CommandText = "DELETE FROM " & Tname & " WHERE " & sInd & " = " & ID
+        cmd.CommandText = "DELETE FROM " & Tname & " WHERE " & sInd & " = " & ID & If(ti = 0, "", " AND tipo=" & ti)
         Try
             cmd.ExecuteNonQuery()
         Catch ex As Exception
@@ -243,7 +243,7 @@ Public Class ClsGiunto
     ''' <param name="ID"></param>
     ''' <remarks></remarks>
     Public Sub ApriOrient(ByRef cnn As OleDbConnection, ByVal ID As Integer)
-        Dim strSql As String, cmd As OleDbCommand, DR As OleDbDataReader
+        Dim strSql As String, cmd As OleDbCommand = Nothing, DR As OleDbDataReader = Nothing
         Dim IndOr As Integer
         Try
             strSql = "SELECT * FROM ponOrient WHERE IDpon=" & ID & " ORDER BY orient"
@@ -261,9 +261,10 @@ Public Class ClsGiunto
                 ' Example: lungh 2.0 at perc 0.5 plus lungh 3.0 at perc 1.0 gives 4.0.
                 mLunghTot += mLungh(IndOr) * mPerc(IndOr)
             End While
-            DR.Close()
-            cmd.Dispose()
         Catch ex As Exception
+        Finally
+            If DR IsNot Nothing Then DR.Close()
+            If cmd IsNot Nothing Then cmd.Dispose()
         End Try
     End Sub
     ''' <summary>

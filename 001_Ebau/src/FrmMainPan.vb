@@ -181,9 +181,6 @@ Public Class FrmMainPan
         Dim SFD As New SaveFileDialog With {.Filter = "File EBAU (*.rw)|*.rw"}
         If SFD.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
         sFile = SFD.FileName
-
-        ' A cancelled dialog returns an empty FileName.
-        If sFile = "" Then Exit Sub
         SalvaProgEbau()
     End Sub
 

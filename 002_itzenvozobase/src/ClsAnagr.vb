@@ -53,18 +53,18 @@ Public Class ClsAnagr
                 .CommandText = sql
                 .Connection = cnn
                 Using rs As IDataReader = .ExecuteReader
-                ' Only the first row is read; on an empty or missing table the error is
-                ' swallowed and the fields keep their previous values.
-                rs.Read()
+                    ' Only the first row is read; on an empty or missing table the error is
+                    ' swallowed and the fields keep their previous values.
+                    rs.Read()
 
-                ' ToString turns a null column into an empty string.
-                committente = rs("committente").ToString
-                indirizzo = rs("indirizzo").ToString
-                telefono = rs("telefono").ToString
-                email = rs("email").ToString
-                esecutore = rs("esecutore").ToString
-                commento = rs("commento").ToString
-                rs.Close()
+                    ' ToString turns a null column into an empty string.
+                    committente = rs("committente").ToString
+                    indirizzo = rs("indirizzo").ToString
+                    telefono = rs("telefono").ToString
+                    email = rs("email").ToString
+                    esecutore = rs("esecutore").ToString
+                    commento = rs("commento").ToString
+                    rs.Close()
                 End Using
             End With
         Catch

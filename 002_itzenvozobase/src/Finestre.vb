@@ -284,29 +284,29 @@ Public Class ClsScherm
         ' Each fallback column name below is tried when the finScherm name is missing, so that
         ' rows read from finestre also load.
         Try
-        DR.Read()
-        Try
-            mTipoCalc = DR("tipoCalc")
-        Catch ex As Exception
-            mTipoCalc = DR("tipoCalcScherm")
-        End Try
-        Try
-            mTipo = DR("tipo")
-        Catch ex As Exception
-            mTipo = DR("tipoTapp")
+            DR.Read()
+            Try
+                mTipoCalc = DR("tipoCalc")
+            Catch ex As Exception
+                mTipoCalc = DR("tipoCalcScherm")
+            End Try
+            Try
+                mTipo = DR("tipo")
+            Catch ex As Exception
+                mTipo = DR("tipoTapp")
 
-        End Try
-        Try
-            mBtrasm = DR("bTrasm")
-        Catch ex As Exception
-            mBtrasm = DR("trasm")
-        End Try
-        mBesterna = DR("bEsterna")
-        Try
-            mFshut = DR("Fshut")
-        Catch exp As Exception
-            mFshut = DR("rid")
-        End Try
+            End Try
+            Try
+                mBtrasm = DR("bTrasm")
+            Catch ex As Exception
+                mBtrasm = DR("trasm")
+            End Try
+            mBesterna = DR("bEsterna")
+            Try
+                mFshut = DR("Fshut")
+            Catch exp As Exception
+                mFshut = DR("rid")
+            End Try
             mTau = DR("tau")
             Rho = DR("rho")
             If mTipo = 0 And mFshut = 0 Then mFshut = 1

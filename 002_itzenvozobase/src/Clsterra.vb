@@ -593,10 +593,8 @@ Public Class ClsTerra
                     End Select
                     Muro.Apri(cnn, ID, IDterr, CInt(DR("tipoPar")))
                 End While
-                DR.Close()
-            Else
-                DR.Close()
             End If
+            DR.Close()
         Else
             'versione vecchia
             Try
@@ -881,10 +879,8 @@ Public Class ClsTerra
                     End Select
                     muro.Apri(cnn, ID, IDterr, CInt(DR("tipoPar")))
                 End While
-                DR.Close()
-            Else
-                DR.Close()
             End If
+            DR.Close()
         Else
             'versione vecchia
             Try

@@ -47,9 +47,8 @@ Public Class ClsOscur
             mTipoTapp = DR("tipotapp")
             mPerm = DR("perm")
             mDeltaR = DR("deltaR")
-            DR.Close()
-            comm.Dispose()
         Catch ex As Exception
+        Finally
             If DR IsNot Nothing Then DR.Close()
             comm.Dispose()
         End Try
@@ -73,9 +72,8 @@ Public Class ClsOscur
             mTipoTapp = DR("tipotapp")
             mPerm = DR("perm")
             mDeltaR = DR("deltaR")
-            DR.Close()
-            comm.Dispose()
         Catch ex As Exception
+        Finally
             DR.Close()
             comm.Dispose()
         End Try
@@ -260,9 +258,8 @@ Public Class ClsScherm
             mTau = DR("tau")
             Rho = DR("rho")
             If mTipo = 0 And mFshut = 0 Then mFshut = 1
-            DR.Close()
-            comm.Dispose()
         Catch ex As Exception
+        Finally
             If DR IsNot Nothing Then DR.Close()
             comm.Dispose()
         End Try
@@ -310,9 +307,8 @@ Public Class ClsScherm
             mTau = DR("tau")
             Rho = DR("rho")
             If mTipo = 0 And mFshut = 0 Then mFshut = 1
-            DR.Close()
-            comm.Dispose()
         Catch
+        Finally
             DR.Close()
             comm.Dispose()
         End Try

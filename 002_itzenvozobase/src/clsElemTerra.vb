@@ -91,7 +91,6 @@ Public Class ClsElemTerra
             Z = CDbl(dr!Z)
             H = CDbl(dr!H)
             Alpha = CDbl(dr!Alpha)
-            dr.Close()
         Catch
         Finally
             If dr IsNot Nothing Then dr.Close()
@@ -114,7 +113,6 @@ Public Class ClsElemTerra
             Z = CDbl(dr!Z)
             H = CDbl(dr!H)
             Alpha = CDbl(dr!Alpha)
-            dr.Close()
         Catch
         Finally
             If dr IsNot Nothing Then dr.Close()

@@ -131,9 +131,7 @@ Public Class FrmCarDinaMat
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
             ' A copy is assigned so that bmp can be disposed afterwards.
-            Dim OldImg As Image = picUR.Image
-            picUR.Image = bmp.Clone()
-            If OldImg IsNot Nothing Then OldImg.Dispose()
+            ZenvozoGraf.CambiaImmagine(picUR, bmp.Clone())
         End If
         MyG.Dispose()
         Pnn.Dispose()
@@ -208,9 +206,7 @@ Public Class FrmCarDinaMat
             Pnn.Color = Color.Black
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
-            Dim OldImg As Image = picT.Image
-            picT.Image = bmp.Clone()
-            If OldImg IsNot Nothing Then OldImg.Dispose()
+            ZenvozoGraf.CambiaImmagine(picT, bmp.Clone())
         End If
         MyG.Dispose()
         Pnn.Dispose()
@@ -279,9 +275,7 @@ Public Class FrmCarDinaMat
             Pnn.Color = Color.Black
             MyG.DrawRectangle(Pnn, bordo, bordo, Lrett, Hrett)
             MyG.Flush()
-            Dim OldImg As Image = picW.Image
-            picW.Image = bmp.Clone()
-            If OldImg IsNot Nothing Then OldImg.Dispose()
+            ZenvozoGraf.CambiaImmagine(picW, bmp.Clone())
         End If
         MyG.Dispose()
         Pnn.Dispose()

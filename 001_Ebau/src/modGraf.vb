@@ -273,11 +273,7 @@ Module modGraf
         'PROGR POiCHE LA PARETE PUO' ESSERE SUPERIORE ORIZZONTALE
         If orient = 100 Then Orientaz = par.Orient Else Orientaz = orient
 
-        If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
-            Dim oldImg As Image = pic.Image
-            pic.Image = Nothing
-            oldImg.Dispose()
-        End If
+        If pic IsNot Nothing Then CambiaImmagine(pic, Nothing)
         With par.materiali
             ' With no layers the picture box is left empty and no file is written.
             If .Any Then

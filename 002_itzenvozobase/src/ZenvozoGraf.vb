@@ -101,6 +101,15 @@ Public NotInheritable Class ZenvozoGraf
     End Function
 
     ''' <summary>
+    ''' Gives the picture box img and disposes the image it showed before.
+    ''' </summary>
+    Public Shared Sub CambiaImmagine(pic As PictureBox, img As Image)
+        Dim oldImg As Image = pic.Image
+        pic.Image = img
+        If oldImg IsNot Nothing Then oldImg.Dispose()
+    End Sub
+
+    ''' <summary>
     ''' Fill colour per material category code. Several codes share a colour, and an unknown code
     ''' gives white.
     ''' </summary>
@@ -205,11 +214,7 @@ Public NotInheritable Class ZenvozoGraf
             orientam = orient
         End If
 
-        If pic IsNot Nothing AndAlso pic.Image IsNot Nothing Then
-            Dim oldImg As Image = pic.Image
-            pic.Image = Nothing
-            oldImg.Dispose()
-        End If
+        If pic IsNot Nothing Then CambiaImmagine(pic, Nothing)
 
         With par.materiali
             ' With no layers the sub returns before drawing, so the picture stays empty and no

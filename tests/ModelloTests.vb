@@ -121,6 +121,25 @@ Public Class ModelloTests
         Assert.InRange(ci.IndMese80, 1, 12)
         Assert.True(ci.FattTemp80(ci.IndMese80) > 0)
         Assert.True(ci.FattTemp80(ci.IndMese80) >= ci.FattTemp80(7))
+
+        ' Temperatura interna nota, lato esterno riscaldato (Te = Ti): si confronta con il clima, non con il calcolo precedente.
+        ci.BsupE = 0
+        ci.TipoCalcSup = 1
+        ci.Tint = 25
+        ci.Tint = 18
+        Assert.Equal(18, ci.Ti(1), 6)
+    End Sub
+
+    <Fact>
+    Public Sub CopieControTerraConIDatiDellOriginale()
+        AppProva.Avvia()
+        Dim ci As New ClsCondSup(Milano()) With {.BsupE = 2}
+        ci.controTerra.Terra.Lambda = 1
+        ci.Up = 0.5
+        Assert.Equal(ci.Te(1), ci.Clone().Te(1), 6)
+
+        Dim par As New ClsPareteLeto(Milano(), New ClsElemTerra With {.Area = 12, .U = 0.4})
+        Assert.Equal(12.0, par.Clone().Area)
     End Sub
 
     <Fact>

@@ -39,8 +39,9 @@ Public Class ClsCondSup
     Private mOrient As Integer = 1
     Public controTerra As ClsTerra = New ClsTerra(0)
     Public Function Clone() As ClsCondSup
-        ' Each property setter below triggers a full recomputation. TipoAmbNrisc is set after Btr,
-        ' so when it is in range the table value replaces the copied Btr.
+        ' Each property setter below triggers a full recomputation, and the last one runs with the
+        ' copied ground object. TipoAmbNrisc is set after Btr, so when it is in range the table
+        ' value replaces the copied Btr.
         Dim c As ClsCondSup = New ClsCondSup(mClima)
         With c
             'variabili private
@@ -63,6 +64,7 @@ Public Class ClsCondSup
             .TipoAmbNrisc = mTipoAmbNrisc
             'clones
             .controTerra = controTerra.Clone()
+            .CalcFattTemp()
         End With
         Return c
     End Function
@@ -331,16 +333,16 @@ Public Class ClsCondSup
     End Property
     Private Sub CalcTemp()
         Dim j As Integer
-        ' With TipoCalcSup = 1, Ti is the larger of Tint and Te. In every other mode, heated
-        ' months get 20 and other months get the outdoor temperature, but never less than 18.
+        ' With TipoCalcSup = 1, Ti is the larger of Tint and the climate's Te. In every other mode,
+        ' heated months get 20 and other months get the outdoor temperature, but never less than 18.
         If mTipoCalcSup = 1 Then
             'il caso che prevede temperatura interna nota
             'La temperatura superficiale non puo essere minore della temperatura interna
             For j = 1 To 12
-                If mTint > mTe(j) Then
+                If mTint > mClima.Te(j) Then
                     mTi(j) = mTint
                 Else
-                    mTi(j) = mTe(j)
+                    mTi(j) = mClima.Te(j)
                 End If
             Next j
         Else

@@ -86,9 +86,8 @@ Public Class ClsPareteLeto
         pt.tipoDato = tipoDato : pt.bChius = bChius : pt.tipoInv = tipoInv : pt.posIso = posIso
         pt.bDivInt = bDivInt
         pt.spessIso = spessIso : pt.UanteOp = UanteOp : pt.isolante = isolante : pt.indDB = indDB
-        ' Writing through the indexer recomputes pt.Area from the copied slots. This replaces the
-        ' value assigned from mArea a few lines above.
-        For i As Integer = 0 To 8 : pt.AreeOrient(i) = mAreeOrient(i) : Next
+        ' The slots are copied past the indexer, so pt.Area keeps the value assigned from mArea.
+        For i As Integer = 0 To 8 : pt.mAreeOrient(i) = mAreeOrient(i) : Next
         pt.Ombre = Ombre.Clone
         Return pt
     End Function

@@ -249,6 +249,14 @@ Public Class StruttureTests
         ' Il pavimento si disegna capovolto dentro la cornice: il primo strato poggia sul bordo inferiore.
         Dim img As Drawing.Bitmap = CType(frm.picPar.Image, Drawing.Bitmap)
         Assert.Equal(Colore("CLS").ToArgb, img.GetPixel(img.Width \ 2, img.Height - 12).ToArgb)
+        ' Disegnato in verticale come in FrmAsciug, i numeri vanno sotto le strisce e non nel margine destro.
+        modGraf.Grafico(frm.picPar, par, 10, 10, 10, 20, 1, "", 0, 0, 1)
+        img = CType(frm.picPar.Image, Drawing.Bitmap)
+        For x As Integer = img.Width - 8 To img.Width - 1
+            For y As Integer = 0 To img.Height - 1
+                Assert.Equal(Drawing.Color.White.ToArgb, img.GetPixel(x, y).ToArgb)
+            Next
+        Next
 
         Dim file As String = Db.NuovoFile()
         IO.File.Copy(ZenvozoIO.percorsoAppl & "/PROG/progPan.mdb", file, True)

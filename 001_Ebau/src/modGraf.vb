@@ -363,7 +363,7 @@ Module modGraf
                 Next
 
                 If bNumeri = 1 Then
-                    ScriviGraf(objGraphics, par, bSx, bDx, bSopra, bSotto, L, H)
+                    ScriviGraf(objGraphics, par, bSx, bDx, bSopra, bSotto, L, H, Orientaz)
                 End If
 
                 objGraphics.Flush()

@@ -295,7 +295,7 @@ Public NotInheritable Class ZenvozoGraf
         End With
 
         If bNumeri = 1 Then
-            ScriviGraf(gBack, par, bSx, bDx, bSopra, bSotto, L, H)
+            ScriviGraf(gBack, par, bSx, bDx, bSopra, bSotto, L, H, orientam)
         End If
 
         gBack.Flush()
@@ -313,8 +313,8 @@ Public NotInheritable Class ZenvozoGraf
     End Sub
 
     Public Shared Sub ScriviGraf(ByRef g As Graphics, ByRef par As ClsPareteBase, bSx As Single, bDx As Single, bSopra As Single,
-                                 bSotto As Single, L As Single, H As Single)
-        'L, H -> dimens immagine completa
+                                 bSotto As Single, L As Single, H As Single, orientam As Integer)
+        'L, H -> dimens immagine completa, orientam -> orientamento con cui sono disegnati gli strati
         Dim x As Single, W As Single, y As Single, hStrato As Single
         Dim mat As ClsMateriale
         Dim fnt As New Font("MS Sans Serif", 10)
@@ -325,7 +325,7 @@ Public NotInheritable Class ZenvozoGraf
                 Exit Sub
             End If
 
-            If par.Orient > 0 Then
+            If orientam > 0 Then
                 x = bSx
                 y = bSopra
                 hStrato = H - bSopra - bSotto
@@ -338,7 +338,7 @@ Public NotInheritable Class ZenvozoGraf
             For n = 1 To .Count
                 mat = .Item(n - 1)
 
-                If par.Orient > 0 Then
+                If orientam > 0 Then
                     W = CSng(mat.Spess * (L - bSx - bDx) / par.Spess)
                 Else
                     hStrato = CSng(mat.Spess * (H - bSopra - bSotto) / par.Spess)
@@ -346,7 +346,7 @@ Public NotInheritable Class ZenvozoGraf
 
                 ' Horizontal layouts put each layer number in the right margin beside its band.
                 ' Vertical layouts put it under the strip.
-                Select Case par.Orient
+                Select Case orientam
                     Case -2, 0
                         g.DrawString(n.ToString, fnt, Brushes.Black, L - bDx, y + hStrato / 2 - fnt.Size)
                         y += hStrato

@@ -100,9 +100,9 @@ Public Class ArchivioTests
         arch.btnSalva.PerformClick()
         Assert.True(arch.btnCp.Enabled)
         Dim ID As Integer = CInt(arch.grdMat.CurrentRow.HeaderCell.Value)
-        ' La curva come la scrive il Salva di FrmCp, nel database SQLite dell'utente.
+        ' La curva come la scrive il Salva di FrmCp, nel database SQLite dell'utente, più un punto con CpDec NULL.
         Dim cmd As New SQLiteCommand("INSERT INTO Cp (IDcurva,T,Cp,CpDec) VALUES (@IDcurva,@T,@Cp,@CpDec)", ZenvozoIO.connUte)
-        For Each p As Double() In {New Double() {20, 1, 1}, New Double() {23, 9, 2}, New Double() {26, 1, 1}}
+        For Each p As Object() In {New Object() {20, 1, 1}, New Object() {23, 9, 2}, New Object() {26, 1, 1}, New Object() {29, 2, DBNull.Value}}
             cmd.Parameters.Clear()
             cmd.Parameters.AddWithValue("@IDcurva", ID)
             cmd.Parameters.AddWithValue("@T", p(0))
@@ -128,8 +128,15 @@ Public Class ArchivioTests
         arch.Close()
 
         Assert.True(modificabile)
-        Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 9, 2}, New Double() {26, 1, 1}}, letti)
-        Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 8, 3}, New Double() {26, 1, 1}}, dopo)
+        Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 9, 2}, New Double() {26, 1, 1}, New Double() {29, 2, 2}}, letti)
+        Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 8, 3}, New Double() {26, 1, 1}, New Double() {29, 2, 2}}, dopo)
+
+        ' Un file importato con una riga senza CpDec e una riga vuota in fondo.
+        Dim file As String = IO.Path.GetTempFileName()
+        IO.File.WriteAllText(file, "T;Cp;CpDec" & vbLf & "20;1;1" & vbLf & "23;9" & vbLf & vbLf)
+        Dim cp As New FrmCp
+        AppProva.Invoca(cp, "LeggiFileTesto", file)
+        Assert.Equal({New Double() {20, 1, 1}, New Double() {23, 9, 9}}, Punti(cp.grdCp))
     End Sub
 
     <Fact>

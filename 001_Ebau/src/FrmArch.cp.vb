@@ -127,7 +127,7 @@ Public Class FrmCp
                     Dim cx As StructCp
                     cx.T = datareader("T")
                     cx.Cp = datareader("Cp")
-                    If datareader("CpDec") Is Nothing Then
+                    If IsDBNull(datareader("CpDec")) Then
                         cx.CpDec = cx.Cp
                     Else
                         cx.CpDec = datareader("CpDec")
@@ -159,7 +159,7 @@ Public Class FrmCp
                     Dim cx As StructCp
                     cx.T = datareader("T")
                     cx.Cp = datareader("Cp")
-                    If datareader("CpDec") Is Nothing Then
+                    If IsDBNull(datareader("CpDec")) Then
                         cx.CpDec = cx.Cp
                     Else
                         cx.CpDec = datareader("CpDec")
@@ -478,12 +478,13 @@ Public Class FrmCp
 
         While Not sr.EndOfStream
             LeggiRiga = sr.ReadLine.Split(";")
-            ' Lines whose Cp reads as 0, such as a header, are skipped.
-            If Val(VirgPunto(LeggiRiga(1))) = 0 Then Continue While
+            ' Lines without Cp or whose Cp reads as 0, such as a header or a blank line, are skipped.
+            If LeggiRiga.Length < 2 OrElse Val(VirgPunto(LeggiRiga(1))) = 0 Then Continue While
             cx = New StructCp
             cx.T = Val(VirgPunto(LeggiRiga(0)))
             cx.Cp = Val(VirgPunto(LeggiRiga(1)))
-            cx.CpDec = Val(VirgPunto(LeggiRiga(2)))
+            ' A line without CpDec takes Cp, as in the grid.
+            cx.CpDec = If(LeggiRiga.Length > 2, Val(VirgPunto(LeggiRiga(2))), cx.Cp)
             calSpec.Add(cx)
         End While
         sr.Close()

@@ -38,6 +38,20 @@ Public Class LibreriaTests
     End Sub
 
     <Fact>
+    Public Sub VetroSalvatoInUnaTabellaConLaSolaEps()
+        Dim cn As OleDbConnection = Db.Apri(Db.NuovoFile("CREATE TABLE finVetri (IDfin INTEGER, nr INTEGER, descr TEXT, spess DOUBLE, lambda DOUBLE, eps DOUBLE, tau DOUBLE, rho DOUBLE);"))
+        Dim v As New ClsVetro With {.descr = "Basso emissivo", .epsInt = 0.1, .tau = 0.8}
+        v.Salva(cn, 5, 1)
+
+        Dim r As New ClsVetro
+        r.Apri(cn, 5, 1)
+        Assert.Equal("Basso emissivo", r.descr)
+        Assert.Equal(0.1, r.epsInt, 6)
+        Assert.Equal(0.837, r.epsEst, 6)
+        cn.Close()
+    End Sub
+
+    <Fact>
     Public Sub ProdottoDiMatriciComplesse()
         Dim a As New ClsMatrCompl, b As New ClsMatrCompl
         a.Z11.Re = 1 : a.Z11.Im = 2 : a.Z12.Re = 3 : a.Z21.Im = 1 : a.Z22.Re = 2

@@ -32,8 +32,20 @@ Public Class ClsVetro
         cmd.Parameters.AddWithValue("@descr", If(descr, ""))
         cmd.ExecuteNonQuery()
         cmd.Parameters.Clear()
-        cmd.CommandText = "UPDATE finVetri SET epsEst=" & ZenvozoUtil.VirgPunto(epsEst.ToString) & ",epsInt=" & ZenvozoUtil.VirgPunto(epsInt.ToString) & " WHERE IDfin=" & IDfin & " AND nr=" & IDve
-        cmd.ExecuteNonQuery()
+        ' A table without emissivity columns gets them as in the SQLite overload.
+        Try
+            cmd.CommandText = "UPDATE finVetri SET epsEst=" & ZenvozoUtil.VirgPunto(epsEst.ToString) & ",epsInt=" & ZenvozoUtil.VirgPunto(epsInt.ToString) & " WHERE IDfin=" & IDfin & " AND nr=" & IDve
+            cmd.ExecuteNonQuery()
+        Catch ex As Exception
+            cmd.CommandText = "ALTER TABLE finVetri ADD epsEst DOUBLE DEFAULT 0.837"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "ALTER TABLE finVetri ADD epsInt DOUBLE DEFAULT 0.837"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "UPDATE finVetri SET epsEst = 0.837, epsInt = 0.837"
+            cmd.ExecuteNonQuery()
+            cmd.CommandText = "UPDATE finVetri SET epsEst=" & ZenvozoUtil.VirgPunto(epsEst.ToString) & ",epsInt=" & ZenvozoUtil.VirgPunto(epsInt.ToString) & " WHERE IDfin=" & IDfin & " AND nr=" & IDve
+            cmd.ExecuteNonQuery()
+        End Try
     End Sub
 
     Public Sub Salva(ByRef cnn As Data.SQLite.SQLiteConnection, IDfin As Integer, IDve As Integer)
